@@ -240,7 +240,7 @@ Public Class AddGroupToGroup
 
     Private Sub ApplyB_Click(sender As Object, e As EventArgs) Handles ApplyB.Click
         ' Zero is the "-- Select a Group" placeholder, so a real target group must be chosen.
-        If cRec.dFields.Item(cRec.dLookup.Item("GroupJoinID")).fData = 0 Then
+        If cRec.dFields(cRec.dLookup.Item("GroupJoinID")).fData = 0 Then
             MsgBox("Must specify a Group before saving record", vbExclamation, "No Name Specified")
             GroupJoinID.Focus()
             Exit Sub

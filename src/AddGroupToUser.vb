@@ -11,7 +11,7 @@ Public Class AddGroupToUser
 
     Private Sub AddGroupToUser_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' This permission is checked again in SetEditingMode whenever the buttons are reset.
-        If AdX.IsAuthorized(ListOf.NewGrpUser) = False Then Me.Close() : Exit Sub
+        If AdX.IsAuthorized(AccSecurity) = False Then Me.Close() : Exit Sub
         Me.Icon = New Icon(Me.GetType, "Lock3.ico")
         cRec.TableName = TableName
         cRec.dLookup = New Dictionary(Of String, Integer)
@@ -21,7 +21,7 @@ Public Class AddGroupToUser
         ' SetClusterValue call below, before ShowRecord replaces Text with the header. A
         ' non-numeric value makes that CLng call throw.
         If String.IsNullOrEmpty(Text) Then
-            CritMess("Unable to add Security Group!!", SysErrors.Ouch, "No UserID Specified!")
+            CritMess("Unable to add Security Group!!", 2211, "No UserID Specified!")
             Close()
             Exit Sub
         End If
@@ -355,7 +355,7 @@ Public Class AddGroupToUser
 
     Public Sub SetEditingMode()
         ' And evaluates both operands, so IsAuthorized runs even when editing is not allowed.
-        EditB.Enabled = (AdX.IsAuthorized(ListOf.NewGrpUser) And SysEditMode.EditAllowed)
+        EditB.Enabled = (AdX.IsAuthorized(AccSecurity) And SysEditMode.EditAllowed)
     End Sub
 
 

@@ -97,7 +97,7 @@ L1:
                 Case True
                     dbCon.ConnectionString = "Server=192.168.1.189;Uid=devuser;Pwd=<DEV_DB_PASSWORD>;Database=fenvorix_db;SSL Mode=None;"
                 Case Else
-                    dbCon.ConnectionString = "Server=mysql.db.example;Uid=appuser;Pwd=<DB_PASSWORD>;Database=fenvorix_db;SSL Mode=Required;"
+                    dbCon.ConnectionString = My.Settings.DbConnection
             End Select
             dbCon.Open()
 
@@ -117,7 +117,7 @@ L1:
                 Case True
                     photoCon.ConnectionString = "Server=192.168.1.189;Uid=devuser;Pwd=<DEV_DB_PASSWORD>;Database=fenvorix_db;SSL Mode=None;"
                 Case Else
-                    photoCon.ConnectionString = "Server=mysql.db.example;Uid=appuser;Pwd=<DB_PASSWORD>;Database=fenvorix_db;SSL Mode=Required;"
+                    photoCon.ConnectionString = My.Settings.DbConnection
             End Select
 
         Catch ex As Exception

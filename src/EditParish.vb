@@ -17,14 +17,14 @@ Public Class EditParish
         cRec = SetRec(cRec)
         If String.IsNullOrEmpty(Me.Text) Then
             'set default Values for new record
-            cRec.dFields.Item(0).fData = 0
-            cRec.dFields.Item(cRec.dLookup("Orlando")).fData = True
+            cRec.dFields(0).fData = 0
+            cRec.dFields(cRec.dLookup("Orlando")).fData = True
             Me.Orlando.Checked = True
             ' A new record opens straight in edit mode, subject to the same permission check as
             ' the Edit button.
             Call EditB_Click(sender, e)
         Else
-            cRec.dFields.Item(0).fData = CLng(Me.Text)
+            cRec.dFields(0).fData = CLng(Me.Text)
             Call LockMe()
             Call SetNormalButtons()
         End If
@@ -50,20 +50,20 @@ Public Class EditParish
                     Try
                         ' Null fields and new records (ID 0) leave the control as it is, so
                         ' defaults such as the checked Orlando box survive.
-                        If Not IsDBNull(.dFields.Item(.dLookup(cCntrl.Name)).fData) And (.dFields.Item(0).fData <> 0) Then
+                        If Not IsDBNull(.dFields(.dLookup(cCntrl.Name)).fData) And (.dFields(0).fData <> 0) Then
                             Select Case cCntrl.GetType.Name
                                 Case "ComboBox"
-                                    CType(cCntrl, ComboBox).SelectedValue = CLng(.dFields.Item(.dLookup(cCntrl.Name)).fData)
+                                    CType(cCntrl, ComboBox).SelectedValue = CLng(.dFields(.dLookup(cCntrl.Name)).fData)
                                 Case "TextBox"
-                                    CType(cCntrl, TextBox).Text = .dFields.Item(.dLookup(cCntrl.Name)).fData
+                                    CType(cCntrl, TextBox).Text = .dFields(.dLookup(cCntrl.Name)).fData
                                 Case "CheckBox"
-                                    CType(cCntrl, CheckBox).Checked = .dFields.Item(.dLookup(cCntrl.Name)).fData
+                                    CType(cCntrl, CheckBox).Checked = .dFields(.dLookup(cCntrl.Name)).fData
                                 Case "RadioButton"
-                                    CType(cCntrl, RadioButton).Checked = .dFields.Item(.dLookup(cCntrl.Name)).fData
+                                    CType(cCntrl, RadioButton).Checked = .dFields(.dLookup(cCntrl.Name)).fData
                                 Case "CheckedListBox"
-                                    CType(cCntrl, CheckedListBox).SelectedIndex = .dFields.Item(.dLookup(cCntrl.Name)).fData
+                                    CType(cCntrl, CheckedListBox).SelectedIndex = .dFields(.dLookup(cCntrl.Name)).fData
                                 Case "DateTimePicker"
-                                    CType(cCntrl, DateTimePicker).Value = .dFields.Item(.dLookup(cCntrl.Name)).fData
+                                    CType(cCntrl, DateTimePicker).Value = .dFields(.dLookup(cCntrl.Name)).fData
                             End Select
                         End If
                     Catch
@@ -74,10 +74,10 @@ Public Class EditParish
                     AddHandler cCntrl.Validated, AddressOf Setvalue
                 End If
             Next
-            If .dFields.Item(0).fData = 0 Then
+            If .dFields(0).fData = 0 Then
                 Me.Text = DefHeader
             Else
-                Me.Text = RecHeader & .dFields.Item(0).fData.ToString
+                Me.Text = RecHeader & .dFields(0).fData.ToString
             End If
         End With
         Call SetHead()
@@ -170,7 +170,7 @@ Public Class EditParish
             "LEFT JOIN weekends ON weekendpositions.WeekendID = " & _
             "weekends.WeekendID) ON people.RecID = weekendpositions.PersonID " & _
             "WHERE (weekendpositions.PositionID = 13) And (people.ParishID = " _
-            & CLng(cRec.dFields.Item(0).fData) & ") ORDER BY people.LName, " & _
+            & CLng(cRec.dFields(0).fData) & ") ORDER BY people.LName, " & _
             "people.FName) As icl LEFT JOIN imagtools ON icl.ImageID = imagtools.ImageID"
         Call PageListOption(cQry, L1)
         ' Places each header label over its column: with L1.Left 6, image 30, FMT1 100 and FMT2
@@ -314,7 +314,7 @@ Public Class EditParish
     Public Sub SetEditingMode()
         ' Edit is offered only when the user has EditCluster access and editing is allowed
         ' system-wide.
-        Me.EditB.Enabled = (AdX.IsAuthorized(ACCESS_LEVEL.EditCluster) _
+        Me.EditB.Enabled = (AdX.IsAuthorized(AccModify) _
             And SysEditMode.EditAllowed)
 
     End Sub

@@ -30,7 +30,7 @@ Public Class EditPosition
         If String.IsNullOrEmpty(Me.Text) Then
             ' Field 0 holds the record key. A key of 0 marks a new record: ShowRecord then leaves
             ' the controls alone, so the Active box stays checked and the header reads DefHeader.
-            cRec.dFields.Item(0).fData = 0
+            cRec.dFields(0).fData = 0
             cRec.dFields(cRec.dLookup("Active")).fData = True
             Active.Checked = True
             ' New records open already unlocked. If editing is not allowed, this only disables the
@@ -200,11 +200,11 @@ Public Class EditPosition
         'Need Only one layer
         cSQL = "SELECT weekendpositions.ServedID AS F_ID, CONCAT(FName,' ',LName) AS FMT1, weekends.Description AS FMT2, weekends.DateStart AS FMT3, imagtools.ImageOb, weekendpositions.PositionID, weekendpositions.WeekendID, 'EditServed' As NEXT_FORM " &
             "FROM imagtools RIGHT JOIN (((weekendpositions LEFT JOIN weekends ON weekendpositions.WeekendID = weekends.WeekendID) LEFT JOIN people ON weekendpositions.PersonID = people.RecID) LEFT JOIN positions ON weekendpositions.PositionID = positions.PositionID) ON imagtools.ImageID = positions.ImageID " &
-            "WHERE (weekendpositions.PositionID = " & cRec.dFields.Item(0).fData & ") " &
+            "WHERE (weekendpositions.PositionID = " & cRec.dFields(0).fData & ") " &
             "ORDER BY weekendpositions.WeekendID"
         PageListOption(cSQL, L1)
         ' For example, a position named "Cook" gives "Cook history".
-        PosLab.Text = cRec.dFields.Item(cRec.dLookup("PositionName")).fData + " history"
+        PosLab.Text = cRec.dFields(cRec.dLookup("PositionName")).fData + " history"
     End Sub
 
     Private Sub SetPage2()

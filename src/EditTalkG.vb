@@ -195,14 +195,14 @@ Public Class EditTalkG
     End Sub
 
     Private Sub LockMe()
-        For Each tab In TabControl1.TabPages
-            CustomMod.LockAllControls(tab)
+        For Each pg As TabPage In TabControl1.TabPages
+            CustomMod.LockAllControls(pg)
         Next
     End Sub
 
     Private Sub UnlockMe()
-        For Each tab In TabControl1.TabPages
-            CustomMod.UnLockAllControls(tab)
+        For Each pg As TabPage In TabControl1.TabPages
+            CustomMod.UnLockAllControls(pg)
         Next
     End Sub
 

@@ -307,13 +307,13 @@ Public Class EditWeekend
 
     Private Sub SaveInfo()
         ' Procedure used to set the Modified Flag equal to true (if it is not already) without causing recursive calls again....
-        If Not CBool(cRec.ModFlag()) Then cRec.ModFlag = True
+        If Not CBool(cRec.ModFlag) Then cRec.ModFlag = True
         ApplyB.Enabled = True
     End Sub
 
     Private Sub SavePhotoA()
         ' Procedure used to set the Modified Flag for Photo equal to true (if it is not already) without causing recursive calls again....
-        If Not CBool(cPhoto.ModFlag()) Then cPhoto.ModFlag = True
+        If Not CBool(cPhoto.ModFlag) Then cPhoto.ModFlag = True
         ApplyB.Enabled = True
     End Sub
 #End Region
@@ -666,7 +666,7 @@ Public Class EditWeekend
 
     Private Sub SetDDMode()
         ' Set the various drag / drop allowances, if we are not authorized to make changes - disable the ability to add people / change information...
-        Dim lUnlock As Boolean = AdX.IsAuthorized(SyncAccess.PrivEdit) Or AdX.IsAuthorized(SyncAccess.PrivAdmin) Or AdX.IsAuthorized(SyncAccess.PrivDBA)
+        Dim lUnlock As Boolean = AdX.IsAuthorized(AccModify) Or AdX.IsAuthorized(AccSetup) Or AdX.IsAuthorized(AccRector)
         PhotoOb.AllowDrop = lUnlock
         L1.AllowDrop = lUnlock
         L2.AllowDrop = lUnlock
@@ -819,11 +819,11 @@ Public Class EditWeekend
     Public Sub SetEditingMode()
         ' Procedure used to dynamically set the various permissions / allowances etc... based on the current 
         ' Security configuration in the system settings for the current user... (Read first, followed by edit setting...)
-        EditB.Enabled = (AdX.IsAuthorized(SyncAccess.PrivEdit) Or AdX.IsAuthorized(SyncAccess.PrivAdmin)) And SysEditMode.EditAllowed
-        AddTeamB.Enabled = (AdX.IsAuthorized(SyncAccess.PrivAdd) Or AdX.IsAuthorized(SyncAccess.PrivAdmin)) And SysEditMode.EditAllowed
-        AddTalkB.Enabled = (AdX.IsAuthorized(SyncAccess.PrivAdd) Or AdX.IsAuthorized(SyncAccess.PrivAdmin)) And SysEditMode.EditAllowed
-        AddCandidateB.Enabled = (AdX.IsAuthorized(SyncAccess.PrivAdd) Or AdX.IsAuthorized(SyncAccess.PrivAdmin)) And SysEditMode.EditAllowed
-        ImportB.Enabled = AdX.IsAuthorized(SyncAccess.PrivWtCsv) And SysEditMode.EditAllowed
+        EditB.Enabled = (AdX.IsAuthorized(AccModify) Or AdX.IsAuthorized(AccSetup)) And SysEditMode.EditAllowed
+        AddTeamB.Enabled = (AdX.IsAuthorized(AccEnter) Or AdX.IsAuthorized(AccSetup)) And SysEditMode.EditAllowed
+        AddTalkB.Enabled = (AdX.IsAuthorized(AccEnter) Or AdX.IsAuthorized(AccSetup)) And SysEditMode.EditAllowed
+        AddCandidateB.Enabled = (AdX.IsAuthorized(AccEnter) Or AdX.IsAuthorized(AccSetup)) And SysEditMode.EditAllowed
+        ImportB.Enabled = AdX.IsAuthorized(AccEnter) And SysEditMode.EditAllowed
     End Sub
 
     Public Function FindTableRec(ByVal cTable As String, ByVal cField As String, ByVal cValue As String) As Long

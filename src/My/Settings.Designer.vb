@@ -41,6 +41,15 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("Server=127.0.0.1;Uid=fenvorix_app;Pwd=Fenvorix-Local-1;Database=fenvorix_db;SSL Mode=None;")> _
+        Public ReadOnly Property DbConnection() As String
+            Get
+                Return CType(Me("DbConnection"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 

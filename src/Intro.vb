@@ -1,0 +1,2 @@
+Public Class Intro
+End Class
