@@ -240,6 +240,7 @@ Public Class AddGroupToUser
             cListOb.Columns("FMT1").DataPropertyName = "FMT1"
             cListOb.Columns("FMT2").DataPropertyName = "FMT2"
             cListOb.Columns("FMT3").DataPropertyName = "FMT3"
+            BindListColumns(cListOb)
         End If
         cListOb.Refresh()
     End Sub

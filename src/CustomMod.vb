@@ -1086,6 +1086,26 @@ L3:
         Return UBound(ddGroup)
     End Function
 
+    Public Sub BindListColumns(cGDv As DataGridView)
+        ' Mono's grid binds a column to its DataPropertyName only when the column is added or the grid binds
+        ' afresh, and generates no column for a field that another column already shows. Re-adding the
+        ' named columns binds them; a column named after each field keeps the Cells("F_ID") look-ups working.
+        Dim cTab As DataTable = TryCast(cGDv.DataSource, DataTable)
+        If cTab Is Nothing Then Exit Sub
+        For Each dgV As DataGridViewColumn In cGDv.Columns.Cast(Of DataGridViewColumn).ToList()
+            If dgV.DataPropertyName <> "" And Not dgV.IsDataBound Then
+                Dim Idx As Integer = dgV.Index
+                cGDv.Columns.Remove(dgV)
+                cGDv.Columns.Insert(Idx, dgV)
+            End If
+        Next
+        For Each dCol As DataColumn In cTab.Columns
+            If Not cGDv.Columns.Contains(dCol.ColumnName) And Not dCol.DataType Is GetType(Byte()) Then
+                cGDv.Columns.Add(New DataGridViewTextBoxColumn With {.Name = dCol.ColumnName, .DataPropertyName = dCol.ColumnName})
+            End If
+        Next
+    End Sub
+
     Public Function SetGridSize(ByRef cGDv As DataGridView) As Boolean
         SetGridSize = False
         Dim xNam(0) As String

@@ -297,6 +297,7 @@ Public Class EditGroup
             cListOb.Columns(cTab & "_FMT1").DataPropertyName = "FMT1"
             cListOb.Columns(cTab & "_FMT2").DataPropertyName = "FMT2"
             cListOb.Columns(cTab & "_FMT3").DataPropertyName = "FMT3"
+            BindListColumns(cListOb)
         End If
         cListOb.Refresh()
         cListOb.Font = New Font("Arial", 9, FontStyle.Regular)

@@ -203,6 +203,7 @@ Public Class EditParish
             cListOb.Columns(cListName & "_FMT1").DataPropertyName = "FMT1"
             cListOb.Columns(cListName & "_FMT2").DataPropertyName = "FMT2"
             cListOb.Columns(cListName & "_FMT3").DataPropertyName = "FMT3"
+            BindListColumns(cListOb)
 
         End If
         cListOb.Refresh()

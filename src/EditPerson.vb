@@ -281,6 +281,7 @@ Public Class EditPerson
             cListOb.Columns(cTab & "_FMT1").DataPropertyName = "FMT1"
             cListOb.Columns(cTab & "_FMT2").DataPropertyName = "FMT2"
             cListOb.Columns(cTab & "_FMT3").DataPropertyName = "FMT3"
+            BindListColumns(cListOb)
         End If
         cListOb.Refresh()
         cListOb.Font = New System.Drawing.Font("Arial", 9, System.Drawing.FontStyle.Regular)

@@ -235,6 +235,7 @@ Public Class EditPosition
                 .Columns(listTable & "_FMT2").DataPropertyName = "FMT2"
                 .Columns("FMT3").DataPropertyName = "FMT3"
             End With
+            BindListColumns(cListOb)
         End If
         cListOb.Refresh()
         cListOb.Font = New System.Drawing.Font("Arial", 9, FontStyle.Regular)

@@ -323,6 +323,7 @@ Public Class EditTable
             cListOb.Columns(cName & "_FMT1").DataPropertyName = "FMT1"
             cListOb.Columns(cName & "_FMT2").DataPropertyName = "FMT2"
             cListOb.Columns(cName & "_FMT3").DataPropertyName = "FMT3"
+            BindListColumns(cListOb)
         End If
         cListOb.Refresh()
         cListOb.Font = New Drawing.Font("Arial", 9, FontStyle.Regular)

@@ -229,6 +229,7 @@ Public Class EditTalk
             cListOb.Columns(cTable & "_FMT1").DataPropertyName = "FMT1"
             cListOb.Columns(cTable & "_FMT2").DataPropertyName = "FMT2"
             cListOb.Columns("FMT3").DataPropertyName = "FMT3"
+            BindListColumns(cListOb)
         End If
         cListOb.Refresh()
         cListOb.Font = New Font("Arial", 9, FontStyle.Regular)

@@ -419,6 +419,7 @@ Public Class EditWeekend
             cListOb.Columns(cTable & "_IMG").DataPropertyName = "ImageOb"
             cListOb.Columns(cTable & "_FMT1").DataPropertyName = "FMT1"
             cListOb.Columns(cTable & "_FMT2").DataPropertyName = "FMT2"
+            BindListColumns(cListOb)
         End If
         cListOb.Refresh()
         cListOb.Font = New Font("Arial", 9, FontStyle.Regular)

@@ -31,6 +31,7 @@ Public Class Main
             cListOb.Columns(cViewName & "_FMT2").DataPropertyName = "F_M2"
             cListOb.Columns(cViewName & "_FMT3").DataPropertyName = "F_M3"
             cListOb.Columns(cViewName & "_FMT4").DataPropertyName = "F_M4"
+            BindListColumns(cListOb)
             cListOb.Refresh()
             cListOb.Font = New Font("Arial", 9, FontStyle.Regular)
         End If
