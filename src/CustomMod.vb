@@ -907,9 +907,9 @@ L15:
             Dim mySend As New System.Net.Mail.MailMessage
 
             cliTP.Credentials = New System.Net.NetworkCredential("mailer@mail.example", "<SMTP_PASSWORD>")
-            cliTP.Port = 587
-            cliTP.Host = "smtp.gmail.com"
-            cliTP.EnableSsl = True
+            cliTP.Port = My.Settings.SmtpPort
+            cliTP.Host = My.Settings.SmtpHost
+            cliTP.EnableSsl = My.Settings.SmtpSsl
 
             mySend.From = New System.Net.Mail.MailAddress(AdX.EmailAdd, AdX.UserFull)
             mySend.ReplyToList.Add(AdX.EmailAdd)
