@@ -119,6 +119,7 @@ Public Class Main
             .Nodes(0).LastNode.Nodes.Add("groups")
             .Nodes(0).LastNode.LastNode.ImageIndex = 15
             .Nodes(0).LastNode.LastNode.SelectedImageIndex = 15
+            .Nodes(0).LastNode.Nodes.Add("", "disabled groups", 15, 15)
         End With
     End Sub
 
@@ -217,7 +218,7 @@ Public Class Main
             If Not e.Node.Parent.Name = "Home" Then
                 ' Leaves map to a two-digit code: the folder's index times 10 plus the leaf's
                 ' index. For example, Cursillistas (1) > Women (1) gives 11. The folder added by
-                ' AddGroupList sits at index 5, so its leaf gives 50.
+                ' AddGroupList sits at index 5, so its leaves give 50 and 51.
                 SelectMainQuery(e.Node.Index + e.Node.Parent.Index * 10)
             End If
         End If
@@ -480,10 +481,12 @@ Public Class Main
             cTxt = CStr(CLng(L1.CurrentRow.Cells("F_ID").Value))
             ddGroup(L1ddHandle).ValueText = cTxt
             ddGroup(L1ddHandle).ValueLong = L1.CurrentRow.Cells("F_ID").Value
-            ' DoDragDrop returns only when the drop ends, so ddControlID is set after the drop has
-            ' finished.
-            L1.DoDragDrop(cTxt, DragDropEffects.Copy)
+            ' ddControlID is set before the drag, because the drop handlers read ddGroup(ddControlID)
+            ' while DoDragDrop runs. The flag is cleared first, because Mono's DoDragDrop hands queued
+            ' moves back to this handler before it returns.
             ddControlID = L1ddHandle
+            ddGroup(L1ddHandle).MouseDown = False
+            L1.DoDragDrop(cTxt, DragDropEffects.Copy)
         End If
         ddGroup(L1ddHandle).MouseDown = False
     End Sub

@@ -57,7 +57,7 @@ CREATE TABLE positions (
   PositionName VARCHAR(50) NULL,
   Description VARCHAR(255) NULL,
   Active TINYINT(1) NOT NULL DEFAULT 1,
-  ImageID INT NULL
+  ImageID INT NULL DEFAULT 20
 );
 
 CREATE TABLE talks (
