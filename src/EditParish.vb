@@ -121,6 +121,7 @@ Public Class EditParish
                 cCntrlvalue = CType(sender, DateTimePicker).Value
         End Select
         cRec = SetClusterValue(cRec, cCntrlname, cCntrlvalue)
+        Call SaveInfo()
     End Sub
     Private Sub SetCombos()
     End Sub

@@ -93,6 +93,12 @@ Public Class EditPerson
         SetListClick()
     End Sub
     Private Sub SetListClick()
+        ' ShowRecord runs again after each save, so the handlers are removed first: a second
+        ' GetButtonID would act on the list the first one has just emptied.
+        RemoveHandler L1.DoubleClick, AddressOf ListSender
+        RemoveHandler L2.DoubleClick, AddressOf ListSender
+        RemoveHandler L3.DoubleClick, AddressOf ListSender
+        RemoveHandler L3.CellClick, AddressOf GetButtonID
         AddHandler L1.DoubleClick, AddressOf ListSender
         AddHandler L2.DoubleClick, AddressOf ListSender
         AddHandler L3.DoubleClick, AddressOf ListSender
@@ -336,7 +342,7 @@ Public Class EditPerson
                 Case MsgBoxResult.Cancel 'abort actions
                     Exit Sub
                 Case MsgBoxResult.Yes 'save changes
-                    cRec = CustomMod.SaveRec(cRec)
+                    SavePerson()
                     ' SaveRec leaves ModFlag set on failure. The form then stays open.
                     If cRec.ModFlag Then
                         ShowRecord()
@@ -365,7 +371,7 @@ Public Class EditPerson
             Exit Sub
         End If
         If cRec.ModFlag Then
-            cRec = CustomMod.SaveRec(cRec)
+            SavePerson()
             If cRec.ModFlag Then
                 'record not saved successfully
             Else
@@ -425,6 +431,17 @@ Public Class EditPerson
         Dim pVal As String = CustomMod.AdX.EncryptPwd(nPwd.Text, cRec.dFields(0).fData)
         cRec = CustomMod.SetClusterValue(cRec, "Pwd", pVal)
         SaveInfo()
+    End Sub
+    Private Sub SavePerson()
+        ' A new person gets its id from the first save, so a password typed for it is hashed again with
+        ' that id, as the login hashes it, and saved.
+        Dim NewRec As Boolean = (cRec.dFields(0).fData = 0)
+        cRec = CustomMod.SaveRec(cRec)
+        If NewRec And nPwd.Text <> "" And Not cRec.ModFlag Then
+            cRec = CustomMod.LoadRec(cRec)
+            nPwd_Validated(nPwd, EventArgs.Empty)
+            cRec = CustomMod.SaveRec(cRec)
+        End If
     End Sub
     Private Sub AddGroupB_Click(sender As Object, e As EventArgs) Handles AddGroupB.Click
         CustomMod.ReopenDialog("AddGroupToUser", cRec.dFields(0).fData.ToString, True)

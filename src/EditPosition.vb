@@ -143,6 +143,7 @@ Public Class EditPosition
             Case Else
         End Select
         cRec = SetClusterValue(cRec, cName, cValue)
+        SaveInfo()
     End Sub
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     ''  Create TAB LISTINGS

@@ -154,6 +154,7 @@ Public Class EditTalk
         End Select
 
         cRec = SetClusterValue(cRec, cName, cValue)
+        SaveInfo()
 
     End Sub
     Private Sub SetCombos()

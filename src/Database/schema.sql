@@ -19,7 +19,7 @@ CREATE TABLE people (
   WorkPhone VARCHAR(25) NULL,
   Email VARCHAR(100) NULL,
   ParishID INT NULL,
-  Gender INT NULL,
+  Gender BIGINT NULL,
   Notes TEXT NULL,
   Status INT NOT NULL DEFAULT 1,
   UserName VARCHAR(50) NULL,
@@ -57,7 +57,7 @@ CREATE TABLE positions (
   PositionName VARCHAR(50) NULL,
   Description VARCHAR(255) NULL,
   Active TINYINT(1) NOT NULL DEFAULT 1,
-  ImageID INT NULL DEFAULT 20
+  ImageID INT NOT NULL DEFAULT 20
 );
 
 CREATE TABLE talks (
