@@ -23,9 +23,9 @@ Public Class EditWeekend
         End Get
     End Property
 
-    Public ReadOnly Property WeekendID() As Long ' Returns indication of the current weekend workig with on this form...
+    Public ReadOnly Property WeekendID() As Integer ' Returns indication of the current weekend workig with on this form...
         Get
-            Return CType(cRec.dFields(0).fData, Long)
+            Return CType(cRec.dFields(0).fData, Integer)
         End Get
     End Property
 
@@ -57,7 +57,7 @@ Public Class EditWeekend
                                 If Not IsDBNull(.dFields(.dLookup.Item(obCtrl.Name)).fData) And .dFields(0).fData <> 0 Then
                                     Select Case obCtrl.GetType.Name
                                         Case "ComboBox"
-                                            CType(obCtrl, ComboBox).SelectedValue = CType(.dFields(.dLookup.Item(obCtrl.Name)).fData, Long)
+                                            CType(obCtrl, ComboBox).SelectedValue = CType(.dFields(.dLookup.Item(obCtrl.Name)).fData, Integer)
                                         Case "TextBox"
                                             CType(obCtrl, TextBox).Text = CType(.dFields(.dLookup.Item(obCtrl.Name)).fData, String)
                                         Case "CheckBox"
@@ -264,6 +264,7 @@ Public Class EditWeekend
                 cFieldValue = CType(sender, DateTimePicker).Value
         End Select
         cRec = SetClusterValue(cRec, cFieldName, cFieldValue)
+        SaveInfo()
     End Sub
 
     Private Sub SetCombos()
@@ -271,7 +272,7 @@ Public Class EditWeekend
         SetComboOption("LocationID", "Location", "", "", "locations", LocationID)
 
         cRst.Tables.Add("Gender")
-        cRst.Tables("Gender").Columns.Add("ID", GetType(Long))
+        cRst.Tables("Gender").Columns.Add("ID", GetType(Integer))
         cRst.Tables("Gender").Columns.Add("I_DESC", GetType(String))
         cRst.Tables("Gender").Rows.Add(0, "<Unspecified>")
         cRst.Tables("Gender").Rows.Add(1, "Male")
@@ -901,9 +902,9 @@ Public Class EditWeekend
             ddGroup(L1ddHandle).ValueText = cDragText
             ddGroup(L1ddHandle).ValueLong = CType(L1.CurrentRow.Cells("FMT3").Value, Long)
             ddControlID = L1ddHandle
+            ddGroup(L1ddHandle).MouseDown = False
             L1.DoDragDrop(cDragText, DragDropEffects.Copy)
         End If
-        ddGroup(L1ddHandle).MouseDown = False
     End Sub
     Private Sub L2_DragEnter(ByVal sender As Object, ByVal e As DragEventArgs) Handles L2.DragEnter
         If e.Data.GetDataPresent(Windows.Forms.DataFormats.Text) Then
@@ -1127,9 +1128,9 @@ AddAttachDone:
             ddGroup(L3ddHandle).ValueText = cDragText
             ddGroup(L3ddHandle).ValueLong = CType(L3.CurrentRow.Cells("FMT3").Value, Long)
             ddControlID = L3ddHandle
+            ddGroup(L3ddHandle).MouseDown = False
             L3.DoDragDrop(cDragText, DragDropEffects.Copy)
         End If
-        ddGroup(L3ddHandle).MouseDown = False
     End Sub
 
     Private Sub L3_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles L3.MouseUp
