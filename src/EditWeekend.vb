@@ -656,7 +656,7 @@ Public Class EditWeekend
             SetNormalButtons()
         End If
         cRec = LoadRec(cRec)                            ' Load / Read / Refresh information on the user's specified object
-        cPhoto.dFields(0).fData = cRec.dFields(cRec.dLookup.Item("PhotoID")).fData
+        cPhoto.dFields(0).fData = If(cRec.dFields(cRec.dLookup.Item("PhotoID")).fData, 0)    ' A new weekend has no PhotoID yet: its photo is new (0)
         If Not (cPhoto.dFields(0).fData Is Nothing Or cPhoto.dFields(0).fData = 0) Then
             cPhoto = LoadPhoto(cPhoto)                  ' Upload photo if there is one associated with this person...
         End If

@@ -23,12 +23,26 @@ Namespace Global.System.Data.OleDb
                 For Each part As String In ConnectionString.Split(";"c)
                     Dim kv() As String = part.Split(New Char() {"="c}, 2)
                     If kv.Length = 2 AndAlso kv(0).Trim().Equals("Data Source", StringComparison.OrdinalIgnoreCase) Then
-                        Return kv(1).Trim().Replace("\"c, IO.Path.DirectorySeparatorChar)
+                        Return Resolve(kv(1).Trim().Replace("\"c, IO.Path.DirectorySeparatorChar))
                     End If
                 Next
                 Return ""
             End Get
         End Property
+
+        ' The providers find a file whatever the case of its name, as Windows does (CustomMod hands them the
+        ' path in lower case): each part of the path is matched to the entry on disk that differs only in case.
+        Friend Shared Function Resolve(cPath As String) As String
+            Dim cDone As String = IO.Path.GetPathRoot(cPath)
+            For Each cPart As String In cPath.Substring(cDone.Length).Split(New Char() {IO.Path.DirectorySeparatorChar}, StringSplitOptions.RemoveEmptyEntries)
+                Dim cNext As String = IO.Path.Combine(cDone, cPart)
+                If Not IO.File.Exists(cNext) AndAlso Not IO.Directory.Exists(cNext) AndAlso IO.Directory.Exists(cDone) Then
+                    cNext = If(IO.Directory.GetFileSystemEntries(cDone).FirstOrDefault(Function(e) IO.Path.GetFileName(e).Equals(cPart, StringComparison.OrdinalIgnoreCase)), cNext)
+                End If
+                cDone = cNext
+            Next
+            Return cDone
+        End Function
 
         Public Sub Open()
             If Not IO.File.Exists(DataSource) AndAlso Not IO.Directory.Exists(DataSource) Then
@@ -77,7 +91,7 @@ Namespace Global.System.Data.OleDb
             Dim cText As String = SelectCommand.CommandText
             Dim cName As String = cText.Substring(cText.IndexOf("["c) + 1, cText.LastIndexOf("]"c) - cText.IndexOf("["c) - 1)
             Dim cFile As String = SelectCommand.Connection.DataSource
-            If IO.Directory.Exists(cFile) Then cFile = IO.Path.Combine(cFile, cName)
+            If IO.Directory.Exists(cFile) Then cFile = OleDbConnection.Resolve(IO.Path.Combine(cFile, cName))
             Dim tTab As DataTable = If(dataSet.Tables.Contains(srcTable), dataSet.Tables(srcTable), dataSet.Tables.Add(srcTable))
             Using xlRead As IExcelDataReader = OleDbConnection.OpenReader(cFile)
                 ' A workbook is read from the sheet that the command names.

@@ -90,6 +90,7 @@ Public Module TestKit
         Dim uiThread As New Threading.Thread(
             Sub()
                 Dim cStart As Date = Date.Now
+                Application.DoEvents()      ' Gives the thread its message queue: Mono starts no timer on a thread without one
                 Dim cTmr As New Timer With {.Interval = 50}
                 AddHandler cTmr.Tick,
                     Sub()
