@@ -386,7 +386,7 @@ Public Class ActiveDx
                                 Case "Int16", "Int32", "Int64", "Double", "Decimal", "Single", "Byte"
                                     LoadUID.dFields(cVal).fData = 0
                                 Case "DateTime"
-                                    LoadUID.dFields(cVal).fData = vbNull
+                                    LoadUID.dFields(cVal).fData = Date.Today
                                 Case "Byte[]"
                                     LoadUID.dFields(cVal).fData = Array.CreateInstance(GetType(Byte), 1)
                             End Select

@@ -24,7 +24,7 @@ Public Class AddGroupToGroup
         cRec = LoadRec(cRec)
         ' The caller passes the owning group's ID in Text. It must be read here, before ShowRecord
         ' replaces Text with a header.
-        cRec = SetClusterValue(cRec, "GroupID", CLng(Text))
+        cRec = SetClusterValue(cRec, "GroupID", CInt(Text))
         cRec = SetClusterValue(cRec, "GroupJoinID", 0)
         ' Unlocking runs before ShowRecord, which attaches the Validated handlers that copy
         ' control values back into cRec.

@@ -19,7 +19,7 @@ Public Class AddGroupToUser
 
         ' The caller passes the user ID in the form's Text. It has to be read here and in the
         ' SetClusterValue call below, before ShowRecord replaces Text with the header. A
-        ' non-numeric value makes that CLng call throw.
+        ' non-numeric value makes that CInt call throw.
         If String.IsNullOrEmpty(Text) Then
             CritMess("Unable to add Security Group!!", 2211, "No UserID Specified!")
             Close()
@@ -31,7 +31,7 @@ Public Class AddGroupToUser
         cRec = LoadRec(cRec)
 
         ' If no values are initiated, set starting values for the record
-        cRec = SetClusterValue(cRec, "UserID", CLng(Text))
+        cRec = SetClusterValue(cRec, "UserID", CInt(Text))
         ' 0 matches the placeholder row's ID. ApplyB_Click treats it as "no group chosen".
         cRec = SetClusterValue(cRec, "GroupJoinID", 0)
         ' Unlocks the controls now when editing is allowed. Otherwise the Edit button stays

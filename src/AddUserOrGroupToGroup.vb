@@ -29,9 +29,9 @@ Public Class AddUserOrGroupToGroup
         ' DefHeader.
         cRec.dFields(0).fData = 0
         cRec = LoadRec(cRec)
-        ' The group being joined comes from the form's Text. CLng needs it to be numeric. GroupID
+        ' The group being joined comes from the form's Text. CInt needs it to be numeric. GroupID
         ' and UserID start at 0, meaning nothing chosen.
-        cRec = SetClusterValue(cRec, "GroupJoinID", CLng(Me.Text))
+        cRec = SetClusterValue(cRec, "GroupJoinID", CInt(Me.Text))
         cRec = SetClusterValue(cRec, "GroupID", 0)
         cRec = SetClusterValue(cRec, "UserID", 0)
         ' This unlocks the controls before they are filled. In read-only mode it only disables the

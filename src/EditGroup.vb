@@ -33,6 +33,11 @@ Public Class EditGroup
         Call SetCombos()
         Call SetBitField()
         Call ShowRecord()
+        ' Ticking the boxes to show an existing group's stored rights is no change by the user.
+        If cRec.dFields(0).fData <> 0 Then
+            cRec.ModFlag = False
+            ApplyB.Enabled = False
+        End If
     End Sub
     Private Sub SetNormalButtons()
         CancelB.Focus()

@@ -55,7 +55,7 @@ Public Class PwdChange
                     Me.DialogResult = Windows.Forms.DialogResult.No
                     Me.Close()
                     ' Ends the whole application, not just this dialog.
-                    System.Windows.Forms.Application.Exit()
+                    End
                 Else
                     cTries += 1S
                 End If
@@ -76,6 +76,7 @@ Public Class PwdChange
         Me.InfoLab.Visible = False
         Me.Cpwd.Text = ""
         Me.NPwd.Text = ""
+        Me.VPwd.Text = ""
         Me.Cpwd.Focus()
         ' Reset so values left in AdX from an earlier showing are not checked.
         AdX.Password = ""
