@@ -137,6 +137,7 @@ Public Class EditServed
                 cTempV = (CType(sender, CheckedListBox)).SelectedIndex
         End Select
         cRec = SetClusterValue(cRec, cTemp, cTempV)
+        Call SaveInfo()
     End Sub
 
 

@@ -234,6 +234,7 @@ Public Class EditTable
 
         End Select
         cRec = SetClusterValue(cRec, cName, cVal)
+        SaveInfo()
     End Sub
 
     Private Sub SetCombos()

@@ -29,7 +29,7 @@ Public Class EditTableL
         ' preselected, Save is enabled and the table list is locked.
         If IsLoaded("EditTable") Then
             If DirectCast(FrmPoint("EditTable"), EditTable).LinkMode = 1 Then
-                WeTableID.SelectedValue = DirectCast(FrmPoint("EditTable"), EditTable).WeTableID
+                WeTableID.SelectedValue = CInt(DirectCast(FrmPoint("EditTable"), EditTable).WeTableID)
                 WeTableID.Update()
                 ' A value set in code raises no Validated event, so the table is written into cRec
                 ' directly and then flagged modified.
@@ -120,6 +120,7 @@ Public Class EditTableL
                 SetVal = CType(sender, CheckedListBox).SelectedIndex
         End Select
         cRec = SetClusterValue(cRec, ColName, SetVal)
+        SaveInfo()
     End Sub
 
     Private Sub SetCombos()
@@ -143,7 +144,7 @@ Public Class EditTableL
         ' also becomes the DataSet table key.
         SetComboOption("t1.RecID", "t1.CName", "", "", "(SELECT people.RecID, CONCAT(FName,' ',LName) AS CName " &
                         "FROM people INNER JOIN weekendpositions ON people.RecID = weekendpositions.PersonID " &
-                        "WHERE ((weekendpositions.PositionID = 11) AND (weekendpositions.WeekendID = 192)) OR " &
+                        "WHERE ((weekendpositions.PositionID = 11) AND (weekendpositions.WeekendID = " & CurRec.dFields(CurRec.dLookup("WeekendID")).fData & ")) OR " &
                         "((weekendpositions.PositionID = 13) AND (weekendpositions.WeekendID = " & CurRec.dFields(CurRec.dLookup("WeekendID")).fData & ")) ORDER BY CONCAT(FName,' ',LName)) t1;", RecID)
         SetComboOption("WeTableID", "TableNam", "", "", "weekendtables", WeTableID)
         CurRec = Nothing

@@ -132,6 +132,7 @@ Public Class EditTalkG
         End With
         ' A sender type not listed above reaches this call with an empty name.
         cRec = CustomMod.SetClusterValue(cRec, vName, vValue)
+        SaveInfo()
     End Sub
 
     Private Sub SetCombos()
@@ -261,6 +262,7 @@ Public Class EditTalkG
             Exit Sub
         End If
         If cRec.ModFlag Then
+            cRec = CustomMod.SaveRec(cRec)
             If Not cRec.ModFlag Then
                 MsgBox("Changes to record successfully saved.", MsgBoxStyle.Information, "Changes stored.")
                 OkB.Focus()
