@@ -81,7 +81,7 @@ Public Module TestKit
     ''' <summary>
     ''' Runs cAct on a new UI thread. Every 50 ms the form on top is handed to the current step; a step
     ''' returns True when it has done its part, and the next step waits for the next form. Forms left
-    ''' open are closed at the end. Fails when a step is left undone after 30 seconds.
+    ''' open are closed at the end. Fails when a step is left undone after 30 seconds or throws.
     ''' </summary>
     Public Sub OnUi(cAct As Action, ParamArray cSteps() As Func(Of Form, Boolean))
         Start()
@@ -95,6 +95,11 @@ Public Module TestKit
                 AddHandler cTmr.Tick,
                     Sub()
                         Try
+                            ' After a failure every form, message boxes included, is closed until the act returns.
+                            If cErr IsNot Nothing Then
+                                CloseAll()
+                                Return
+                            End If
                             If Idx < cSteps.Length Then
                                 Dim cTop As Form = TopForm()
                                 If cTop IsNot Nothing AndAlso cSteps(Idx)(cTop) Then Idx += 1
@@ -104,8 +109,6 @@ Public Module TestKit
                             End If
                         Catch ex As Exception
                             If cErr Is Nothing Then cErr = ex
-                            cTmr.Stop()
-                            CloseAll()
                         End Try
                     End Sub
                 cTmr.Start()

@@ -55,8 +55,10 @@ Public Class WeekendImportPhotoTests
         Return Function(cF As Form)
                    Dim cDlg As Object = DialogOf(cF)
                    If Not TypeOf cDlg Is FileDialog Then Return False
-                   Field(Of ComboBox)(cDlg, "fileNameComboBox").Text = cFile
-                   cF.BeginInvoke(New MethodInvoker(AddressOf Field(Of Button)(cDlg, "openSaveButton").PerformClick))
+                   cF.BeginInvoke(New MethodInvoker(Sub()
+                                                        Field(Of ComboBox)(cDlg, "fileNameComboBox").Text = cFile
+                                                        Field(Of Button)(cDlg, "openSaveButton").PerformClick()
+                                                    End Sub))
                    Return True
                End Function
     End Function
