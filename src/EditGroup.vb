@@ -137,6 +137,12 @@ Public Class EditGroup
         ReadBitField = mVal
     End Function
     Private Sub SetListClick()
+        ' ShowRecord runs again after each save, so the handlers are removed first: a second
+        ' GetButtonID would act on the list the first one has just emptied.
+        RemoveHandler L1.DoubleClick, AddressOf ListSender
+        RemoveHandler L2.DoubleClick, AddressOf ListSender
+        RemoveHandler L1.CellClick, AddressOf GetButtonID
+        RemoveHandler L2.CellClick, AddressOf GetButtonID
         AddHandler L1.DoubleClick, AddressOf ListSender
         AddHandler L2.DoubleClick, AddressOf ListSender
         AddHandler L1.CellClick, AddressOf GetButtonID

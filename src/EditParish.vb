@@ -85,6 +85,7 @@ Public Class EditParish
         Call SetListClick()
     End Sub
     Private Sub SetListClick()
+        RemoveHandler L1.DoubleClick, AddressOf ListSender
         AddHandler L1.DoubleClick, AddressOf ListSender
     End Sub
 

@@ -122,6 +122,7 @@ Public Class EditTable
         SetListClick()
     End Sub
     Private Sub SetListClick()
+        RemoveHandler L1.DoubleClick, AddressOf ListSender
         AddHandler L1.DoubleClick, AddressOf ListSender
         ' DragEnter compares the drag source with this handle so the grid refuses rows dragged out
         ' of itself.

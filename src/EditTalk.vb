@@ -117,6 +117,7 @@ Public Class EditTalk
     End Sub
     Private Sub SetListClick()
         ' Add Handler for double-click of vDGV
+        RemoveHandler L1.DoubleClick, AddressOf ListSender
         AddHandler L1.DoubleClick, AddressOf ListSender
     End Sub
 

@@ -106,6 +106,10 @@ Public Class EditWeekend
 
     Private Sub SetListClick()
         ' Setup the Double Click events on Lists / Grids...
+        RemoveHandler L1.DoubleClick, AddressOf ListSender
+        RemoveHandler L2.DoubleClick, AddressOf ListSender
+        RemoveHandler L3.DoubleClick, AddressOf ListSender
+        RemoveHandler L4.DoubleClick, AddressOf ListSender
         AddHandler L1.DoubleClick, New System.EventHandler(AddressOf ListSender)
         AddHandler L2.DoubleClick, New System.EventHandler(AddressOf ListSender)
         AddHandler L3.DoubleClick, New System.EventHandler(AddressOf ListSender)

@@ -117,12 +117,17 @@ Public Class SecurityTests
     End Sub
 
     <Fact>
-    Public Sub AddMemberRefusesAnEmptyChoiceAndSavesThePersonPicked()
+    Public Sub AfterASaveAddMemberRefusesAnEmptyChoiceSavesThePersonPickedAndTheXRemovesIt()
         LoginAs(AccSecurity)
         Dim cGroup As Long = NewGroup(0), cPerson As Long = NewPerson()
         Dim cTo As Object = Nothing
-        Dim cMembers As List(Of String)
+        Dim cMembers, cAfter As List(Of String)
         OnUi(Sub() ReopenDialog("EditGroup", cGroup.ToString, True),
+             OnForm(Of EditGroup)(Sub(f)
+                                      f.COpt2.Checked = True
+                                      f.ApplyB.PerformClick()
+                                  End Sub),
+             Answer("OK"),
              OnForm(Of EditGroup)(Sub(f)
                                       f.TabControl1.SelectedIndex = 1
                                       f.AddMemberB.PerformClick()
@@ -141,12 +146,19 @@ Public Class SecurityTests
              Answer("OK"),
              OnForm(Of EditGroup)(Sub(f)
                                       cMembers = Rows(f.L1)
+                                      f.L1.CurrentCell = f.L1.Rows(0).Cells(5)
+                                      Raise(f.L1, "OnCellClick", New DataGridViewCellEventArgs(5, 0))
+                                  End Sub),
+             Answer("Yes"), Answer("OK"),
+             OnForm(Of EditGroup)(Sub(f)
+                                      cAfter = Rows(f.L1)
                                       f.Close()
                                   End Sub))
         Assert.Equal(cGroup, CLng(cTo))
         Assert.Contains("Must specify a Person or Group before saving record", Messages)
-        Assert.Equal(1L, Exec("SELECT COUNT(*) FROM grouplink WHERE UserID = @p0 AND GroupJoinID = @p1", cPerson, cGroup))
-        Assert.Single(cMembers)
+        Assert.Equal(CStr(Cell("SELECT LName FROM people WHERE RecID = @p0", cPerson)) & ", P", cMembers.Single())
+        Assert.Empty(cAfter)
+        Assert.Equal(0L, Exec("SELECT COUNT(*) FROM grouplink WHERE GroupJoinID = @p0", cGroup))
     End Sub
 
     <Fact>

@@ -10,6 +10,7 @@ Imports MySqlConnector
 Public Module TestKit
     Private Started As Boolean
     Public ReadOnly Messages As New List(Of String)
+    Private ActError As Exception       ' Thrown by a posted act: BeginInvoke would swallow it
 
     ''' <summary>The program's default form instances (My.Forms), as its own code reaches them.</summary>
     Friend ReadOnly Property Forms As My.MyProject.MyForms
@@ -87,6 +88,7 @@ Public Module TestKit
         Start()
         Dim cErr As Exception = Nothing
         Dim Idx As Integer = 0
+        ActError = Nothing
         Dim uiThread As New Threading.Thread(
             Sub()
                 Dim cStart As Date = Date.Now
@@ -95,6 +97,7 @@ Public Module TestKit
                 AddHandler cTmr.Tick,
                     Sub()
                         Try
+                            If cErr Is Nothing Then cErr = ActError
                             ' After a failure every form, message boxes included, is closed until the act returns.
                             If cErr IsNot Nothing Then
                                 CloseAll()
@@ -126,6 +129,7 @@ Public Module TestKit
                 Catch ex As Exception
                     If cErr Is Nothing Then cErr = ex
                 End Try
+                If cErr Is Nothing Then cErr = ActError
                 cTmr.Stop()
                 CloseAll()
             End Sub)
@@ -176,7 +180,13 @@ Public Module TestKit
         Return Function(cF As Form)
                    If Not TypeOf cF Is T OrElse Not cF.IsHandleCreated Then Return False
                    If cReady IsNot Nothing AndAlso Not cReady(DirectCast(cF, T)) Then Return False
-                   cF.BeginInvoke(cAct, cF)
+                   cF.BeginInvoke(New MethodInvoker(Sub()
+                                                        Try
+                                                            cAct(DirectCast(cF, T))
+                                                        Catch ex As Exception
+                                                            ActError = ex
+                                                        End Try
+                                                    End Sub))
                    Return True
                End Function
     End Function
