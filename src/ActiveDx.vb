@@ -239,11 +239,13 @@ Public Class ActiveDx
                     MyRec = SetRec(MyRec)
                     .dFields(0).fData = cLogin.UserID
                     MyRec = LoadRec(MyRec)
-                    cLogin.Pwd = EncryptPwd(cLogin.Npwd, cLogin.UserID)
-                    MyRec = SetClusterValue(MyRec, "Pwd", cLogin.Pwd)
+                    MyRec = SetClusterValue(MyRec, "Pwd", EncryptPwd(cLogin.Npwd, cLogin.UserID))
                     MyRec = SetClusterValue(MyRec, "PwdChangeLogin", False)
                     MyRec.ModFlag = True
                     MyRec = SaveRec(MyRec)
+                    ' The password held for this login changes only once the database holds it.
+                    If MyRec.ModFlag Then Return 6
+                    cLogin.Pwd = MyRec.dFields(MyRec.dLookup("Pwd")).fData
                 End With
             Catch
                 Err.Clear()

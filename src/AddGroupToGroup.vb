@@ -89,6 +89,7 @@ Public Class AddGroupToGroup
     End Sub
 
     Private Sub ListSender(ByVal sender As Object, ByVal e As EventArgs)
+        If CType(sender, DataGridView).CurrentRow Is Nothing Then Exit Sub
         Dim cFormName As String
         Dim cRecNo As Long
         cRecNo = CType(CType(sender, DataGridView).CurrentRow.Cells.Item("F_ID").Value, Long)
@@ -227,6 +228,8 @@ Public Class AddGroupToGroup
                     Exit Sub
                 Case vbYes
                     ApplyB_Click(sender, e)
+                    ' A refused or failed save keeps the form open with the changes.
+                    If cRec.ModFlag Then Exit Sub
                 Case vbNo
                 Case Else
                     Exit Sub

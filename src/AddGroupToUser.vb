@@ -111,6 +111,7 @@ Public Class AddGroupToUser
     End Sub
 
     Private Sub ListSender(sender As Object, e As EventArgs)
+        If CType(sender, DataGridView).CurrentRow Is Nothing Then Exit Sub
         ' The grid must have F_ID and NEXT_FORM columns. F_ID must convert to Long.
         Dim RecNum As Long = CType(sender, DataGridView).CurrentRow.Cells("F_ID").Value
         ReopenDialog(CType(sender, DataGridView).CurrentRow.Cells("NEXT_FORM").Value.ToString, RecNum.ToString, False)
@@ -286,6 +287,8 @@ Public Class AddGroupToUser
                     Exit Sub
                 Case MsgBoxResult.Yes
                     ApplyB_Click(sender, e)
+                    ' A refused or failed save keeps the form open with the changes.
+                    If cRec.ModFlag Then Exit Sub
                 Case MsgBoxResult.No
                 Case Else
                     Exit Sub

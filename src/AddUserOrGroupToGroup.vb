@@ -98,6 +98,7 @@ Public Class AddUserOrGroupToGroup
     Private Sub SetListClick()
     End Sub
     Private Sub ListSender(sender As Object, e As EventArgs)
+        If CType(sender, DataGridView).CurrentRow Is Nothing Then Exit Sub
         With DirectCast(sender, DataGridView)
             Dim ThisOb As Long
             ThisOb = CLng(.CurrentRow.Cells("F_ID").Value)
@@ -249,6 +250,8 @@ Public Class AddUserOrGroupToGroup
             Select Case MsgBox("Current record properties have been modified." & vbCrLf & "Do you want to save the changes?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNoCancel, "Changes Not Saved!!")
                 Case MsgBoxResult.Yes
                     ApplyB_Click(sender, e)
+                    ' A refused or failed save keeps the form open with the changes.
+                    If cRec.ModFlag Then Exit Sub
                 Case MsgBoxResult.Cancel
                     Exit Sub
                 Case MsgBoxResult.No

@@ -95,7 +95,7 @@ L1:
             If dbCon.State = ConnectionState.Open Then dbCon.Close()
             Select Case xDebugMode
                 Case True
-                    dbCon.ConnectionString = "Server=192.168.1.189;Uid=devuser;Pwd=<DEV_DB_PASSWORD>;Database=fenvorix_db;SSL Mode=None;"
+                    dbCon.ConnectionString = My.Settings.DebugDbConnection
                 Case Else
                     dbCon.ConnectionString = My.Settings.DbConnection
             End Select
@@ -115,7 +115,7 @@ L1:
             End If
             Select Case xDebugMode
                 Case True
-                    photoCon.ConnectionString = "Server=192.168.1.189;Uid=devuser;Pwd=<DEV_DB_PASSWORD>;Database=fenvorix_db;SSL Mode=None;"
+                    photoCon.ConnectionString = My.Settings.DebugDbConnection
                 Case Else
                     photoCon.ConnectionString = My.Settings.DbConnection
             End Select
@@ -161,7 +161,7 @@ L1:
             dbCon.Open()
 
         Catch
-            dbCon = Nothing
+            dbCon = New MySqlConnection(dbCon.ConnectionString)
             CritMess(Err.Description, Err.Number, "Error in CCCon")
             Err.Clear()
             Return False
@@ -175,7 +175,7 @@ L1:
             photoCon.Open()
 
         Catch
-            photoCon = Nothing
+            photoCon = New MySqlConnection(photoCon.ConnectionString)
             CritMess(Err.Description, Err.Number, "Error in PICCon")
             Err.Clear()
             Return False
@@ -189,7 +189,7 @@ L1:
             xlCon.Open()
 
         Catch ex As Exception
-            xlCon = Nothing
+            xlCon = New OleDbConnection With {.ConnectionString = xlCon.ConnectionString}
             CritMess(Err.Description, Err.Number, "Error in XLCCon")
             Err.Clear()
             Return False
@@ -212,6 +212,7 @@ L1:
 
             Return Nothing
         End Try
+        If dbCon.State = ConnectionState.Open Then dbCon.Close()
     End Function
 
     Public Function SetRec(cRec As XRecx) As XRecx
@@ -515,7 +516,6 @@ L1:
                             If Not SaveRec.dFields(Idx).fData Is DBNull.Value And Not SaveRec.dFields(Idx).fData Is Nothing Then
                                 dRow(Lkey.Key) = SaveRec.dFields(Idx).fData
                             End If
-                            SaveRec.dFields(Idx).ModFlag = False
                         End If
                     Next
                     .Rows.Add(dRow)
@@ -539,7 +539,6 @@ L1:
                             If Not SaveRec.dFields(Idx).fData Is DBNull.Value And Not SaveRec.dFields(Idx).fData Is Nothing Then
                                 .Rows(0)(Lkey.Key) = SaveRec.dFields(Idx).fData
                             End If
-                            SaveRec.dFields(Idx).ModFlag = False
                         End If
                     Next
                     Cmdbilder.GetUpdateCommand()
@@ -547,6 +546,10 @@ L1:
             End With
 
             RecDa.Update(RecDs, "OutTab")
+            ' The fields count as saved only once the update has gone through, so a failed save keeps them for the next try.
+            For Idx = 1 To UBound(SaveRec.dFields)
+                SaveRec.dFields(Idx).ModFlag = False
+            Next
             SaveRec.ModFlag = False
             SaveRec.dFields(0).fData = RecDs.Tables("OutTab").Rows(0)(0)
 
@@ -906,7 +909,7 @@ L15:
             Dim cliTP As New System.Net.Mail.SmtpClient
             Dim mySend As New System.Net.Mail.MailMessage
 
-            cliTP.Credentials = New System.Net.NetworkCredential("mailer@mail.example", "<SMTP_PASSWORD>")
+            cliTP.Credentials = New System.Net.NetworkCredential(My.Settings.SmtpUser, My.Settings.SmtpPassword)
             cliTP.Port = My.Settings.SmtpPort
             cliTP.Host = My.Settings.SmtpHost
             cliTP.EnableSsl = My.Settings.SmtpSsl
@@ -981,15 +984,15 @@ L15:
                     Next
                 End If
             End With
+            ImportCandidates = True
 
         Catch Ex As Exception
             MsgBox(Err.Description + " - " + Err.Number.ToString(), MsgBoxStyle.Critical, "Error")
         End Try
+L3:
         xlDs = Nothing
         xlDa = Nothing
         If xlCon.State = ConnectionState.Open Then xlCon.Close()
-        ImportCandidates = True
-L3:
         Exit Function
     End Function
 

@@ -53,6 +53,7 @@ Public Class DebugF
 
     Private Sub DGV_DoubleClick(sender As Object, e As EventArgs) Handles DGV.DoubleClick
         ' F_ID is hidden but still holds the row's ServedID.
+        If DGV.CurrentRow Is Nothing Then Exit Sub
         Call CustomMod.CritMess("The Record You Clicked Is " & DGV.CurrentRow.Cells("F_ID").Value.ToString, 1234, "Test")
     End Sub
 End Class

@@ -72,6 +72,7 @@ Public Class EditGroup
                     End Try
                     ' Only controls on Tab1 whose name matches a field of the record are wired,
                     ' and the control name is the field key used by Setvalue.
+                    RemoveHandler mCtrl.Validated, AddressOf Setvalue
                     AddHandler mCtrl.Validated, AddressOf Setvalue
                     .dFields(.dLookup(mCtrl.Name)).OnForm = True
                 End If
@@ -150,8 +151,8 @@ Public Class EditGroup
     End Sub
     Private Sub GetButtonID(sender As Object, e As DataGridViewCellEventArgs)
         ' Column 5 is the sixth grid column, the "X" button bound to FMT3, which the queries fill
-        ' with the grouplink LinkID.
-        If e.ColumnIndex = 5 Then
+        ' with the grouplink LinkID. A click on the column's header (row -1) removes nothing.
+        If e.ColumnIndex = 5 And e.RowIndex >= 0 Then
             Dim LinkID As Long = CType(CType(sender, DataGridView).CurrentRow.Cells("FMT3").Value, Long)
             DeleteLink(sender, e, LinkID)
         End If
@@ -178,6 +179,7 @@ Public Class EditGroup
         End If
     End Sub
     Private Sub ListSender(sender As Object, e As EventArgs)
+        If CType(sender, DataGridView).CurrentRow Is Nothing Then Exit Sub
         ' F_ID is the record to open and NEXT_FORM names the form for it, EditPerson for people
         ' and EditGroup for groups.
         Dim mval As Long = CType(CType(sender, DataGridView).CurrentRow.Cells("F_ID").Value, Long)
@@ -356,6 +358,8 @@ Public Class EditGroup
                 Case MsgBoxResult.Cancel
                     Exit Sub
                 Case MsgBoxResult.Yes
+                    ' Save's own check refuses a record without its required entry.
+                    If GroupName.Text = "" Then ApplyB_Click(sender, e) : Exit Sub
                     ' If ModFlag is still set after SaveRec, the save did not go through, and the
                     ' form stays open on the current values.
                     cRec = CustomMod.SaveRec(cRec)

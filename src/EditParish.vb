@@ -71,6 +71,7 @@ Public Class EditParish
                         ' remaining controls still load.
                         Err.Clear()
                     End Try
+                    RemoveHandler cCntrl.Validated, AddressOf Setvalue
                     AddHandler cCntrl.Validated, AddressOf Setvalue
                 End If
             Next
@@ -90,6 +91,7 @@ Public Class EditParish
     End Sub
 
     Private Sub ListSender(sender As Object, e As EventArgs)
+        If CType(sender, DataGridView).CurrentRow Is Nothing Then Exit Sub
         Dim IDx As Long = CLng(CType(sender, DataGridView).CurrentRow.Cells("F_ID").Value)
         ReopenDialog(CType(sender, DataGridView).CurrentRow.Cells("NEXT_FORM").Value.ToString, IDx.ToString, False)
     End Sub
@@ -228,13 +230,14 @@ Public Class EditParish
         Next
     End Sub
     Private Sub EditB_Click(sender As Object, e As EventArgs) Handles EditB.Click
-        If SysEditMode.EditAllowed Then
+        If SysEditMode.EditAllowed And AdX.IsAuthorized(AccModify) Then
             Me.CancelB.Focus()
             Me.EditB.Enabled = False
             Me.Icon = New Icon(Me.GetType, "Lock3.ico")
             Call UnlockMe()
         Else
             Me.EditB.Enabled = False
+            Call LockMe()
         End If
     End Sub
     Private Sub OkB_Click(sender As Object, e As EventArgs) Handles OkB.Click
@@ -247,6 +250,8 @@ Public Class EditParish
                 Case 2
                     Exit Sub
                 Case 6
+                    ' Save's own check refuses a record without its required entry.
+                    If Me.ParishName.Text = "" Then ApplyB_Click(sender, e) : Exit Sub
                     cRec = SaveRec(cRec)
                     ' ModFlag still set after SaveRec means the save did not complete, so the form
                     ' stays open.

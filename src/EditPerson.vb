@@ -57,6 +57,7 @@ Public Class EditPerson
                         ' rest from loading.
                         Err.Clear()
                     End Try
+                    RemoveHandler cItem.Validated, AddressOf Setvalue
                     AddHandler cItem.Validated, AddressOf Setvalue
                     .dFields(.dLookup(cItem.Name)).OnForm = True
                 End If
@@ -76,6 +77,7 @@ Public Class EditPerson
                     Catch ex As Exception
                         Err.Clear()
                     End Try
+                    RemoveHandler cItem.Validated, AddressOf Setvalue
                     AddHandler cItem.Validated, AddressOf Setvalue
                     .dFields(.dLookup(cItem.Name)).OnForm = True
                 End If
@@ -109,8 +111,9 @@ Public Class EditPerson
     End Sub
     Private Sub GetButtonID(sender As Object, e As DataGridViewCellEventArgs)
         ' Column 5 is the sixth column in L3's order, the "X" button column. It carries
-        ' grouplink.LinkID, so a click there removes the membership and not the group.
-        If e.ColumnIndex = 5 Then
+        ' grouplink.LinkID, so a click there removes the membership and not the group. A click on
+        ' the column's header (row -1) removes nothing.
+        If e.ColumnIndex = 5 And e.RowIndex >= 0 Then
             Dim LinkID As Long = CType(sender, DataGridView).CurrentRow.Cells("FMT3").Value
             DeleteLink(sender, e, LinkID)
         End If
@@ -138,6 +141,7 @@ Public Class EditPerson
         End If
     End Sub
     Private Sub ListSender(sender As Object, e As EventArgs)
+        If CType(sender, DataGridView).CurrentRow Is Nothing Then Exit Sub
         ' The row's F_ID is opened in the form named by its NEXT_FORM cell.
         Dim ChildID As Long = CType(sender, DataGridView).CurrentRow.Cells("F_ID").Value
         CustomMod.ReopenDialog(CType(sender, DataGridView).CurrentRow.Cells("NEXT_FORM").Value.ToString, ChildID.ToString, False)
@@ -342,6 +346,8 @@ Public Class EditPerson
                 Case MsgBoxResult.Cancel 'abort actions
                     Exit Sub
                 Case MsgBoxResult.Yes 'save changes
+                    ' Save's own check refuses a record without its required entry.
+                    If FName.Text = "" Then ApplyB_Click(sender, e) : Exit Sub
                     SavePerson()
                     ' SaveRec leaves ModFlag set on failure. The form then stays open.
                     If cRec.ModFlag Then

@@ -85,6 +85,7 @@ Public Class EditPosition
                         Err.Clear()
                     End Try
                     ' Writes the control's value back into cRec when focus leaves it.
+                    RemoveHandler uColl.Validated, AddressOf Setvalue
                     AddHandler uColl.Validated, New EventHandler(AddressOf Setvalue)
                 End If
             Next
@@ -259,7 +260,7 @@ Public Class EditPosition
     ' ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     ''''     ENABLE CONTROLS AND ADJUST FOR EDITING
     Private Sub EditB_Click(sender As Object, e As EventArgs) Handles EditB.Click
-        If SysEditMode.EditAllowed Then
+        If SysEditMode.EditAllowed And AdX.IsAuthorized(4) Then
             '    unlock the fields for editing
             CancelB.Focus()
             EditB.Enabled = False
@@ -267,6 +268,7 @@ Public Class EditPosition
             UnlockMe()
         Else
             EditB.Enabled = False
+            LockMe()
         End If
     End Sub
 
@@ -277,6 +279,8 @@ Public Class EditPosition
                                "Do you want to save the changes?",
                                MsgBoxStyle.Exclamation + vbYesNoCancel, "Changes Not Saved!!")
                 Case MsgBoxResult.Yes
+                    ' Save's own check refuses a record without its required entry.
+                    If PositionName.Text = "" Then ApplyB_Click(sender, e) : Exit Sub
                     cRec = SaveRec(cRec)
                     ' If ModFlag is still set, the save did not complete, so the form stays open
                     ' and redisplays the record.

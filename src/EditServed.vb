@@ -84,6 +84,7 @@ Public Class EditServed
                     End Try
                     ' Once a control is validated, Setvalue writes its value back into cRec under
                     ' the control's name.
+                    RemoveHandler cControl.Validated, AddressOf Setvalue
                     AddHandler cControl.Validated, AddressOf Setvalue
                 End If
             Next
@@ -109,6 +110,7 @@ Public Class EditServed
     ''' Opens the form named in the current row's NEXT_FORM cell with that row's F_ID.
     ''' </summary>
     Private Sub ListSender(sender As Object, e As EventArgs)
+        If CType(sender, DataGridView).CurrentRow Is Nothing Then Exit Sub
         Dim mRec As Long
         mRec = CLng(CType(sender, DataGridView).CurrentRow.Cells("F_ID").Value)
         Call ReopenDialog(CType(sender, DataGridView).CurrentRow.Cells("NEXT_FORM").Value.ToString(), mRec.ToString(), False)
@@ -250,6 +252,8 @@ Public Class EditServed
                 Case MsgBoxResult.Cancel
                     Exit Sub
                 Case MsgBoxResult.Yes
+                    ' Save's own check refuses a record without its required entry.
+                    If cRec.dFields(cRec.dLookup("PersonID")).fData = 0 Then ApplyB_Click(sender, e) : Exit Sub
                     cRec = SaveRec(cRec)
                     ' If ModFlag is still set after SaveRec, the save failed; the form stays open
                     ' and redisplays the record.
@@ -310,15 +314,15 @@ Public Class EditServed
     End Sub
 
     Private Sub GoWeekend_Click(sender As Object, e As EventArgs) Handles GoWeekend.Click
-        Call ReopenDialog("EditWeekend", Me.WeekendID.SelectedValue.ToString(), False)
+        If Me.WeekendID.SelectedValue IsNot Nothing Then Call ReopenDialog("EditWeekend", Me.WeekendID.SelectedValue.ToString(), False)
     End Sub
 
     Private Sub GoPerson_Click(sender As Object, e As EventArgs) Handles GoPerson.Click
-        Call ReopenDialog("EditPerson", Me.PersonID.SelectedValue.ToString(), False)
+        If Me.PersonID.SelectedValue IsNot Nothing Then Call ReopenDialog("EditPerson", Me.PersonID.SelectedValue.ToString(), False)
     End Sub
 
     Private Sub GoPosition_Click(sender As Object, e As EventArgs) Handles GoPosition.Click
-        Call ReopenDialog("EditPosition", Me.PositionID.SelectedValue.ToString(), False)
+        If Me.PositionID.SelectedValue IsNot Nothing Then Call ReopenDialog("EditPosition", Me.PositionID.SelectedValue.ToString(), False)
     End Sub
 
     Private Sub EditServed_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing

@@ -105,6 +105,7 @@ Public Class EditTable
                     Catch
                         Err.Clear()
                     End Try
+                    RemoveHandler cCtl.Validated, AddressOf Setvalue
                     AddHandler cCtl.Validated, AddressOf Setvalue
                 End If
             End With
@@ -167,6 +168,7 @@ Public Class EditTable
         Dim m1 As ContextMenuStrip = CType(tS.GetCurrentParent(), ContextMenuStrip)
         Dim cGrid As DataGridView = CType(m1.SourceControl, DataGridView)
         Dim cRow As DataGridViewRow = cGrid.CurrentRow
+        If cRow Is Nothing Then Exit Sub
         ' F_ID is tblassignment.AttableID, taken from the SetPage0 query.
         Dim cX As Long = cRow.Cells("F_ID").Value
         Dim cY As Long = tS.Tag
@@ -205,6 +207,7 @@ Public Class EditTable
     ''' EditTableL, passing the AttableID.
     ''' </summary>
     Private Sub ListSender(sender As Object, e As EventArgs)
+        If CType(sender, DataGridView).CurrentRow Is Nothing Then Exit Sub
         Dim cX As Long = DirectCast(sender, DataGridView).CurrentRow.Cells("F_ID").Value
         ReopenDialog(DirectCast(sender, DataGridView).CurrentRow.Cells("NEXT_FORM").Value.ToString, cX.ToString, False)
     End Sub
@@ -371,6 +374,8 @@ Public Class EditTable
             Select Case MsgBox("Current record properties have been modified." & vbCrLf &
                        "Do you want to save the changes?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNoCancel, "Changes Not Saved!!")
                 Case MsgBoxResult.Yes
+                    ' Save's own check refuses a record without its required entry.
+                    If cRec.dFields(cRec.dLookup("WeekendID")).fData = 0 Then ApplyB_Click(sender, e) : Exit Sub
                     cRec = SaveRec(cRec)
                     If cRec.ModFlag Then
                         ShowRecord()
@@ -435,7 +440,7 @@ Public Class EditTable
     End Sub
 
     Private Sub GoWeekend_Click(sender As Object, e As EventArgs) Handles GoWeekend.Click
-        ReopenDialog("EditWeekend", WeekendID.SelectedValue.ToString, False)
+        If WeekendID.SelectedValue IsNot Nothing Then ReopenDialog("EditWeekend", WeekendID.SelectedValue.ToString, False)
     End Sub
 
     Private Sub EditServed_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing

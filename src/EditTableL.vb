@@ -76,6 +76,7 @@ Public Class EditTableL
                     End Try
                     ' A control is bound only when its Name equals a column name in dLookup.
                     ' Setvalue relies on the same rule.
+                    RemoveHandler cBox.Validated, AddressOf Setvalue
                     AddHandler cBox.Validated, AddressOf Setvalue
                 End If
             Next
@@ -94,6 +95,7 @@ Public Class EditTableL
     End Sub
 
     Private Sub ListSender(sender As Object, e As EventArgs)
+        If CType(sender, DataGridView).CurrentRow Is Nothing Then Exit Sub
         ' The grid must have F_ID and NEXT_FORM columns. NEXT_FORM names the dialog to open.
         Dim CurID As Long = CType(sender, DataGridView).CurrentRow.Cells("F_ID").Value
         ReopenDialog(CType(sender, DataGridView).CurrentRow.Cells("NEXT_FORM").Value.ToString, CurID.ToString, False)
@@ -125,11 +127,12 @@ Public Class EditTableL
 
     Private Sub SetCombos()
         Dim CurRec As New XRecx
-        If IsLoaded("EditTable") Then
+        ' Without the table form the member's own table gives the weekend.
+        If IsLoaded("EditTable") Or cRec.dFields(0).fData <> 0 Then
             CurRec.TableName = "weekendtables"
             CurRec.dLookup = New Dictionary(Of String, Integer)
             CurRec = SetRec(CurRec)
-            CurRec.dFields(0).fData = DirectCast(FrmPoint("EditTable"), EditTable).WeTableID
+            CurRec.dFields(0).fData = If(IsLoaded("EditTable"), DirectCast(FrmPoint("EditTable"), EditTable).WeTableID, cRec.dFields(cRec.dLookup("WeTableID")).fData)
             CurRec = LoadRec(CurRec)
             ' An ID of 0 after LoadRec means the table row was not found. The combos are then left
             ' unbound.
@@ -246,6 +249,8 @@ Public Class EditTableL
             Select Case MsgBox("Current record properties have been modified." + vbNewLine +
                                 "Do you want to save the changes?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNoCancel, "Changes Not Saved!!")
                 Case MsgBoxResult.Yes
+                    ' Save's own check refuses a record without its required entry.
+                    If cRec.dFields(cRec.dLookup("RecID")).fData = 0 Then ApplyB_Click(sender, e) : Exit Sub
                     cRec = SaveRec(cRec)
                     ' A failed save keeps the dialog open instead of closing and losing the edits.
                     If cRec.ModFlag Then
@@ -310,11 +315,11 @@ Public Class EditTableL
     End Sub
 
     Private Sub GoPerson_Click(sender As Object, e As EventArgs) Handles GoPerson.Click
-        ReopenDialog("EditPerson", RecID.SelectedValue.ToString, False)
+        If RecID.SelectedValue IsNot Nothing Then ReopenDialog("EditPerson", RecID.SelectedValue.ToString, False)
     End Sub
 
     Private Sub GoTable_Click(sender As Object, e As EventArgs) Handles GoTable.Click
-        ReopenDialog("EditTable", WeTableID.SelectedValue.ToString, False)
+        If WeTableID.SelectedValue IsNot Nothing Then ReopenDialog("EditTable", WeTableID.SelectedValue.ToString, False)
     End Sub
 
     Private Sub EditTableL_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing

@@ -94,6 +94,7 @@ Public Class EditTalk
                         Err.Clear()
                     End Try
                     ' * * * Make sure we are aware of modification on screen
+                    RemoveHandler clust.Validated, AddressOf Setvalue
                     AddHandler clust.Validated, AddressOf Setvalue
                 End If
             Next
@@ -122,6 +123,7 @@ Public Class EditTalk
     End Sub
 
     Private Sub ListSender(ByVal sender As Object, ByVal e As System.EventArgs)
+        If CType(sender, DataGridView).CurrentRow Is Nothing Then Exit Sub
         Dim cRef As Long = CLng(CType(sender, DataGridView).CurrentRow.Cells("F_ID").Value)
         ' NEXT_FORM holds the form name that SetPage1 puts in every row, 'EditTalkG'.
         Call ReopenDialog(CType(sender, DataGridView).CurrentRow.Cells("NEXT_FORM").Value.ToString, cRef.ToString, False)
@@ -269,6 +271,8 @@ Public Class EditTalk
             Select Case MsgBox("Current record properties have been modified." & vbCrLf _
                 & "Do you want to save the changes?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNoCancel, "Changes Not Saved!!")
                 Case MsgBoxResult.Yes
+                    ' Save's own check refuses a record without its required entry.
+                    If Talk.Text = "" Then ApplyB_Click(sender, e) : Exit Sub
                     cRec = SaveRec(cRec)
                     ' ModFlag still set after SaveRec means the save did not go through. The form
                     ' stays open showing the record.

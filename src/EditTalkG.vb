@@ -78,6 +78,7 @@ Public Class EditTalkG
                         Err.Clear()
                     End Try
                     ' Each bound control writes its value back into cRec after it validates.
+                    RemoveHandler ctl.Validated, AddressOf Setvalue
                     AddHandler ctl.Validated, AddressOf Setvalue
                 End If
             Next
@@ -97,6 +98,7 @@ Public Class EditTalkG
     End Sub
 
     Private Sub ListSender(sender As Object, e As EventArgs)
+        If CType(sender, DataGridView).CurrentRow Is Nothing Then Exit Sub
         ' The grid must have F_ID and NEXT_FORM columns, as bound in PageListOption.
         Dim X As Long = CType(sender, Windows.Forms.DataGridView).CurrentRow.Cells("F_ID").Value
         CustomMod.ReopenDialog(CType(sender, Windows.Forms.DataGridView).CurrentRow.Cells("NEXT_FORM").Value.ToString,
@@ -233,6 +235,8 @@ Public Class EditTalkG
             If Answer = vbCancel Then ' Don't do anything
                 Exit Sub
             ElseIf Answer = vbYes Then ' Save record and then load next form
+                ' Save's own check refuses a record without its required entry.
+                If cRec.dFields(cRec.dLookup("PersonID")).fData = 0 Then ApplyB_Click(sender, e) : Exit Sub
                 cRec = CustomMod.SaveRec(cRec)
                 ' A save that leaves ModFlag set has failed, so the form redisplays the record and
                 ' stays open.
@@ -290,15 +294,15 @@ Public Class EditTalkG
     End Sub
 
     Private Sub GoWeekend_Click(sender As Object, e As EventArgs) Handles GoWeekend.Click
-        CustomMod.ReopenDialog("EditWeekend", WeekendID.SelectedValue.ToString, False)
+        If WeekendID.SelectedValue IsNot Nothing Then CustomMod.ReopenDialog("EditWeekend", WeekendID.SelectedValue.ToString, False)
     End Sub
 
     Private Sub GoPerson_Click(sender As Object, e As EventArgs) Handles GoPerson.Click
-        CustomMod.ReopenDialog("EditPerson", PersonID.SelectedValue.ToString, False)
+        If PersonID.SelectedValue IsNot Nothing Then CustomMod.ReopenDialog("EditPerson", PersonID.SelectedValue.ToString, False)
     End Sub
 
     Private Sub GoPosition_Click(sender As Object, e As EventArgs) Handles GoTalk.Click
-        CustomMod.ReopenDialog("EditTalk", TalkID.SelectedValue.ToString, False)
+        If TalkID.SelectedValue IsNot Nothing Then CustomMod.ReopenDialog("EditTalk", TalkID.SelectedValue.ToString, False)
     End Sub
     Private Sub EditServed_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Clean up global structures

@@ -73,6 +73,7 @@ Public Class EditWeekend
                             Catch
                                 Err.Clear()
                             End Try
+                            RemoveHandler obCtrl.Validated, AddressOf Setvalue
                             AddHandler obCtrl.Validated, New System.EventHandler(AddressOf Setvalue)
                             .dFields(.dLookup.Item(obCtrl.Name)).OnForm = True
                         End If
@@ -97,7 +98,7 @@ Public Class EditWeekend
             Dim nRatio As Double                    ' Resize ratio used for photo property (to maintain aspect ratio as we change size)
             aByt = cPhoto.dFields(cPhoto.dLookup.Item("ImageOb")).fData     ' Store the Array to hold the binary information
             obMs = New MemoryStream(aByt)           ' Get the binary informaton from the Array
-            PhotoOb.Image = Image.FromStream(obMs)  ' Create The photo from binary information...
+            PhotoOb.Image = New Bitmap(Image.FromStream(obMs))  ' Create The photo from binary information (a copy, as the stream is disposed below)...
             nRatio = PhotoOb.Image.Height / PhotoOb.Image.Width     ' Get the current height to width ratio... 
             PhotoOb.Height = PhotoOb.Width * nRatio                 ' Set the height to maintain the current ratio
             obMs.Dispose()                          ' Dispose of the Memory Stream to free system resourses
@@ -206,6 +207,7 @@ Public Class EditWeekend
         Dim cGrid As DataGridView               ' Grid object used when trying to find the ID of the selected item from Grid
         obTsi = sender                          ' Setup easier class to track...
         cGrid = CType(CType(obTsi.GetCurrentParent, ContextMenuStrip).SourceControl, DataGridView)  ' Find the parentage of the context click 
+        If cGrid.CurrentRow Is Nothing Then Exit Sub
         nId = CType(cGrid.CurrentRow.Cells("F_ID").Value, Long)  ' Find the F_ID of the line that was right clicked (needed for row removal or position change)
         nTag = CType(obTsi.Tag, Long)           ' Get the Tag associated with the click
         xRec = New XRecx
@@ -236,6 +238,7 @@ Public Class EditWeekend
     End Sub
 
     Private Sub ListSender(ByVal sender As Object, ByVal e As EventArgs)
+        If CType(sender, DataGridView).CurrentRow Is Nothing Then Exit Sub
         Dim nId As Long
         Dim obGo As DataGridView
         obGo = sender
@@ -490,6 +493,8 @@ Public Class EditWeekend
             Else                    '    Otherwise process their request...
                 ' Add new record into Database
                 If cRes = MsgBoxResult.Yes Then
+                    ' Save's own check refuses a record without its required entry.
+                    If Description.Text = "" Then ApplyB_Click(sender, e) : Exit Sub
                     ' Try to save any changes to the Photo record used for weekend Image
                     If cPhoto.ModFlag Then
                         cPhoto = SavePhoto(cPhoto)
@@ -722,7 +727,7 @@ Public Class EditWeekend
                 obRead.Read(aBin, 0, ifPhoto.Length)                    '   Read the file's binary contents into the allocated byte array
                 obRead.Close()                                          '   Close the file object
                 obMs = New MemoryStream(aBin)                           '   Now create a memory stream objet from the byte array (so we can use it in a vb.net Image object)
-                PhotoOb.Image = Image.FromStream(obMs)                  '   Now create a real photo from the MemoryStream by converting it...
+                PhotoOb.Image = New Bitmap(Image.FromStream(obMs))      '   Now create a real photo from the MemoryStream by converting it (a copy, as the stream is disposed below)...
                 nFactor = PhotoOb.Image.Height / PhotoOb.Image.Width    '   Get the current height to width ratio... 
                 PhotoOb.Height = PhotoOb.Width * nFactor                '   Set the height to maintain the current ratio
                 obRead.Dispose()                                        '   Get rid of the read Stream object
@@ -753,6 +758,7 @@ Public Class EditWeekend
         ofdImg.FileName = cRec.dFields(cRec.dLookup.Item("Description")).fData.ToString & " Photo.jpg"
         ofdImg.CheckPathExists = True
         ofdImg.CheckFileExists = False
+        If cPhoto.dFields(cPhoto.dLookup.Item("ImageOb")).fData Is Nothing Then Exit Sub ' No stored photo: there is nothing to write
         If ofdImg.ShowDialog() = DialogResult.OK Then
             nFr = New FileStream(ofdImg.FileName, FileMode.Create, FileAccess.Write)
             ReDim aBin(cPhoto.dFields(cPhoto.dLookup.Item("FileSize")).fData)
@@ -857,15 +863,15 @@ Public Class EditWeekend
         If cRec.dFields(0).fData <> 0 Then
             ofdImg.Filter = "Excel 2007+ files (*.xlsx)|*.xlsx|Excel 97 - 2003 files (*.xls)|*.xls|All files (*.*)|*.*"
             ofdImg.FileName = cRec.dFields(cRec.dLookup.Item("Description")).fData.ToString & " Photo"
-            ofdImg.ShowDialog()
+            If ofdImg.ShowDialog() <> DialogResult.OK Then Exit Sub
             ToggleHDRS(True)
             If ImportCandidates(ofdImg.FileName, CType(cRec.dFields(0).fData, Long), CType(cRec.dFields(cRec.dLookup("WeekendGender")).fData, Short)) Then
                 RefreshPage2()          ' Refresh the page (to display the newly inserted records...
                 Beep()
                 MsgBox("Information successfully imported from Candidate Excel Spreadsheet." & vbCrLf & _
                        "Please verify the data and correct as needed.", MsgBoxStyle.OkCancel + MsgBoxStyle.Information, "Import Successful!")
-                ToggleHDRS(False)
             End If
+            ToggleHDRS(False)
         End If
     End Sub
 
@@ -901,7 +907,7 @@ Public Class EditWeekend
     Private Sub L1_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles L1.MouseMove
         Dim cDragText As String
         ' Only respond to a drag if the compare value indicates a mouse down event....
-        If ddGroup(L1ddHandle).MouseDown Then
+        If ddGroup(L1ddHandle).MouseDown AndAlso L1.CurrentRow IsNot Nothing Then
             cDragText = CType(L1.CurrentRow.Cells("FMT3").Value, Long)
             ddGroup(L1ddHandle).ValueText = cDragText
             ddGroup(L1ddHandle).ValueLong = CType(L1.CurrentRow.Cells("FMT3").Value, Long)
@@ -949,7 +955,7 @@ Public Class EditWeekend
         xRec = SetClusterValue(xRec, "WeekendID", cRec.dFields(cRec.dLookup.Item("WeekendID")).fData) ' Store the Weekend ID
         xRec = SetClusterValue(xRec, "TalkID", 40)                       ' Store the default Talk ID
 
-        xRec = SetClusterValue(xRec, "PersonID", ddGroup(ddControlID).ValueLong)  ' Store the Person ID of the dragged person
+        xRec = SetClusterValue(xRec, "PersonID", nPersonID)  ' Store the Person ID of the dropped person
         xRec = SaveRec(xRec)
         If xRec.dFields(0).fData <> 0 Then
             RefreshPage1()      ' Link was added, refresh the page with new information
@@ -989,7 +995,7 @@ AddAttachDone:
         End If
         xRec.dFields(0).fData = 0      ' make sure the flag indicates that we are addding....
         xRec = SetClusterValue(xRec, "WeekendID", cRec.dFields(cRec.dLookup.Item("WeekendID")).fData) ' Store the Weekend ID
-        xRec = SetClusterValue(xRec, "PersonID", CType(e.Data.GetData(DataFormats.Text), Long))    ' Store the dropped Person ID
+        xRec = SetClusterValue(xRec, "PersonID", nPersonID)    ' Store the dropped Person ID
         xRec = SetClusterValue(xRec, "PositionID", 19)    ' Store default value for candidate
 
         xRec = SaveRec(xRec)
@@ -1052,8 +1058,8 @@ AddAttachDone:
                             Beep()
                             MsgBox("Information successfully imported from Candidate Excel Spreadsheet." & vbCrLf & _
                                    "Please verify the data and correct as needed.", MsgBoxStyle.OkCancel + MsgBoxStyle.Information, "Import Successful!")
-                            ToggleHDRS(False)
                         End If
+                        ToggleHDRS(False)
                     End If
                 End If
             End If
@@ -1127,7 +1133,7 @@ AddAttachDone:
     Private Sub L3_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles L3.MouseMove
         Dim cDragText As String
         ' Only respond to a drag if the compare value indicates a mouse down event....
-        If ddGroup(L3ddHandle).MouseDown Then
+        If ddGroup(L3ddHandle).MouseDown AndAlso L3.CurrentRow IsNot Nothing Then
             cDragText = CType(L3.CurrentRow.Cells("FMT3").Value, Long)
             ddGroup(L3ddHandle).ValueText = cDragText
             ddGroup(L3ddHandle).ValueLong = CType(L3.CurrentRow.Cells("FMT3").Value, Long)

@@ -19,9 +19,8 @@ Public Class Main
         If cRst.Tables.Contains(cViewName) Then
             cRst.Tables.Remove(cViewName)
         End If
-        cRst = ComboTab(cSql, cViewName, cRst)
-        ' If ComboTab returns Nothing, the grid keeps its previous rows.
-        If Not cRst Is Nothing Then
+        ' If ComboTab returns Nothing, the grid keeps its previous rows and cRst stays for the next load.
+        If Not ComboTab(cSql, cViewName, cRst) Is Nothing Then
             cListOb.DataSource = cRst.Tables(cListOb.Name)
             ' The query must return F_ID, ImageOb and F_M1 to F_M4. ListSender and the drag code
             ' also read cells named F_ID and NEXT_FORM.
@@ -72,6 +71,11 @@ Public Class Main
             Beep()
             MsgBox("You must change your password to continue.", MsgBoxStyle.Information, "Password expired!")
             cLgn = PwdChange.ShowDialog
+            ' Without the new password the program goes no further.
+            If cLgn <> DialogResult.OK Then
+                Application.Exit()
+                Exit Sub
+            End If
         End If
         ' This must run before SetTree and SizeTree, so that the added folder gets expanded, gets
         ' icon 13 and is counted in the tree height.
@@ -409,6 +413,7 @@ Public Class Main
         Dim lvId As Long
         ' Double-click opens the form named in the row's NEXT_FORM with the row's F_ID. The New
         ' buttons instead pass an empty id and True.
+        If CType(sender, DataGridView).CurrentRow Is Nothing Then Exit Sub
         lvId = CType(sender, DataGridView).CurrentRow.Cells("F_ID").Value
         ReopenDialog(CType(sender, DataGridView).CurrentRow.Cells("NEXT_FORM").Value.ToString, lvId.ToString, False)
     End Sub
@@ -476,7 +481,7 @@ Public Class Main
         Dim cTxt As String
         ' The drag starts on the first move after a left press. Clearing the flag on every move
         ' allows only one drag per press.
-        If ddGroup(L1ddHandle).MouseDown Then
+        If ddGroup(L1ddHandle).MouseDown AndAlso L1.CurrentRow IsNot Nothing Then
             ' F_ID must convert to a Long.
             cTxt = CStr(CLng(L1.CurrentRow.Cells("F_ID").Value))
             ddGroup(L1ddHandle).ValueText = cTxt

@@ -29,7 +29,7 @@ Must specify: To, Subject, Message",
 
     Private Sub SendMail_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        If String.IsNullOrEmpty(Me.Text.Length) Then
+        If String.IsNullOrEmpty(Me.Text) Then
             Me.Close()
             Return
         End If

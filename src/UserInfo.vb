@@ -46,6 +46,7 @@ Public Class UserInfo
                     Catch
                         Err.Clear()
                     End Try
+                    RemoveHandler ctl.Validated, AddressOf Setvalue
                     AddHandler ctl.Validated, AddressOf Setvalue
                     .dFields(.dLookup(ctl.Name)).OnForm = True
                 End If
@@ -92,6 +93,7 @@ Public Class UserInfo
                        "The database is currently locked by another user." & vbCrLf & _
                        "Read only mode active!", vbInformation, "Unable to change password.")
                 Me.Close()
+                Return
             End If
         End If
         ' ModFlag 0 compares as False, so any validated edit marks the record modified.

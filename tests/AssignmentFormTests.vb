@@ -127,6 +127,18 @@ Public Class AssignmentFormTests
         Dim cWk = Weekend(), cP = Person("S")
         Dim cID = Served(cWk, cP, 4)
         Dim cOpened As New List(Of String)
+        ' On a new assignment nothing is chosen yet, and the buttons open nothing.
+        OnUi(Sub() ReopenDialog("EditServed", "", True),
+             OnForm(Of EditServed)(Sub(f)
+                                       Dim cBefore As Integer = Application.OpenForms.Count
+                                       f.GoWeekend.PerformClick()
+                                       f.GoPerson.PerformClick()
+                                       f.GoPosition.PerformClick()
+                                       cOpened.Add(CStr(Application.OpenForms.Count - cBefore))
+                                       f.Close()
+                                   End Sub))
+        Assert.Equal("0", cOpened.Single())
+        cOpened.Clear()
         OnUi(Sub() Open("EditServed", cID),
              OnForm(Of EditServed)(Sub(f) f.GoWeekend.PerformClick()),
              OnForm(Of EditWeekend)(Sub(f)
@@ -182,6 +194,18 @@ Public Class AssignmentFormTests
         Dim cID = Exec("INSERT INTO talklink (WeekendID, PersonID, TalkID) VALUES (@p0, @p1, 14)", cWk, cP)
         Dim cOpened As New List(Of String)
         Dim cTalkG = Function() CType(FrmPoint("EditTalkG"), EditTalkG)
+        ' On a new assignment nothing is chosen yet, and the buttons open nothing.
+        OnUi(Sub() ReopenDialog("EditTalkG", "", True),
+             OnForm(Of EditTalkG)(Sub(f)
+                                      Dim cBefore As Integer = Application.OpenForms.Count
+                                      f.GoTalk.PerformClick()
+                                      f.GoPerson.PerformClick()
+                                      f.GoWeekend.PerformClick()
+                                      cOpened.Add(CStr(Application.OpenForms.Count - cBefore))
+                                      f.Close()
+                                  End Sub))
+        Assert.Equal("0", cOpened.Single())
+        cOpened.Clear()
         OnUi(Sub() Open("EditTalkG", cID),
              OnForm(Of EditTalkG)(Sub(f) f.GoTalk.PerformClick()),
              OnForm(Of EditTalk)(Sub(f)
@@ -237,6 +261,7 @@ Public Class AssignmentFormTests
         OnUi(Sub() Open("EditTable", cT),
              OnForm(Of EditTable)(Sub(f) f.AddPersonB.PerformClick(), Function(f) f.L1.DataSource IsNot Nothing),
              OnForm(Of EditTableL)(Sub(f)
+                                       f.GoPerson.PerformClick()     ' no person chosen yet: opens nothing
                                        cOffered.AddRange(CType(f.RecID.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CLng(r("ID"))))
                                        cTable = f.WeTableID.SelectedValue
                                        Pick(f.RecID, cCand)
@@ -286,6 +311,9 @@ Public Class AssignmentFormTests
                                       ddGroup(cSrc).ValueText = cP.ToString()
                                       ddGroup(cSrc).ValueLong = cP
                                       ddControlID = cSrc
+                                      ' The menu of the empty list has no row to act on.
+                                      RightClick(f.L1, New Drawing.Point(5, 5))
+                                      f.L1.ContextMenuStrip.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = "Delete").PerformClick()
                                       Dim cArgs As New DragEventArgs(New DataObject(DataFormats.Text, cP.ToString()), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
                                       Raise(f.L1, "OnDragEnter", cArgs)
                                       cEffect = cArgs.Effect
@@ -302,6 +330,18 @@ Public Class AssignmentFormTests
         Dim cWk = Weekend()
         Dim cT = Exec("INSERT INTO weekendtables (WeekendID, TableNam) VALUES (@p0, 'T1')", cWk)
         Dim cSaveOn As Boolean, cOpened As String = ""
+        ' A new table with no weekend: Go to weekend opens nothing, and Close with Yes refuses to save it.
+        Dim cName As String = Tag("T")
+        OnUi(Sub() ReopenDialog("EditTable", "", True),
+             OnForm(Of EditTable)(Sub(f)
+                                      f.GoWeekend.PerformClick()
+                                      f.TableNam.Text = cName
+                                      Leave(f.TableNam)
+                                      f.OkB.PerformClick()
+                                  End Sub),
+             Answer("Yes"), Answer("OK"), OnForm(Of EditTable)(Sub(f) f.CancelB.PerformClick()))
+        Assert.Equal("Must specify a weekend before saving record", Messages.Last())
+        Assert.Equal(0L, Exec("SELECT COUNT(*) FROM weekendtables WHERE TableNam = @p0", cName))
         OnUi(Sub() Open("EditTable", cT),
              OnForm(Of EditTable)(Sub(f)
                                       f.EditB.PerformClick()
@@ -387,12 +427,13 @@ Public Class AssignmentFormTests
         Dim cM = Member(cT, cP)
         Dim cOpened As New List(Of String)
         Dim cMember = Function() CType(FrmPoint("EditTableL"), EditTableL)
-        OnUi(Sub() Open("EditTable", cT),
-             OnForm(Of EditTable)(Sub(f)
-                                      f.L1.CurrentCell = RowOf(f.L1, cM).Cells("L1_FMT1")
-                                      Raise(f.L1, "OnDoubleClick", EventArgs.Empty)
-                                  End Sub, Function(f) f.L1.DataSource IsNot Nothing),
-             OnForm(Of EditTableL)(Sub(f) f.GoPerson.PerformClick()),
+        Dim cShown As Object = Nothing
+        ' Opened on its own, as a person's history opens it, without the table's form.
+        OnUi(Sub() Open("EditTableL", cM),
+             OnForm(Of EditTableL)(Sub(f)
+                                       cShown = f.RecID.SelectedValue
+                                       f.GoPerson.PerformClick()
+                                   End Sub),
              OnForm(Of EditPerson)(Sub(f)
                                        cOpened.Add(f.Text)
                                        cMember().GoTable.PerformClick()
@@ -402,6 +443,7 @@ Public Class AssignmentFormTests
                                       cMember().BeginInvoke(New MethodInvoker(AddressOf cMember().DeleteB.PerformClick))
                                   End Sub),
              Answer("Yes"), Answer("OK"))
+        Assert.Equal(cP, CLng(cShown))
         Assert.StartsWith("Cursillista ID# " & cP, cOpened(0))
         Assert.Equal("Weekend Tables" & cT, cOpened(1))
         Assert.Equal(0L, Exec("SELECT COUNT(*) FROM tblassignment WHERE AttableID = @p0", cM))

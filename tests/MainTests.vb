@@ -124,6 +124,8 @@ Public Class MainTests
         Dim w As Long = Exec("INSERT INTO weekends (Description) VALUES (@p0)", cDesc)
         Dim shown As String = ""
         OnMain(OnForm(Of Main)(Sub(f)
+                                   f.L1.CurrentCell = Nothing      ' no row, as in an empty list: nothing opens
+                                   Raise(f.L1, "OnDoubleClick", EventArgs.Empty)
                                    f.L1.CurrentCell = RowOf(f.L1, w).Cells("L1_FMT1")
                                    Raise(f.L1, "OnDoubleClick", EventArgs.Empty)
                                End Sub),
@@ -163,6 +165,10 @@ Public Class MainTests
         OnMain(OnForm(Of Main)(Sub(f)
                                    ReopenDialog("EditWeekend", w.ToString, False)
                                    f.MenuTree.SelectedNode = Leaf(f, 1, 0)
+                                   ' With no row, as in an empty list, a press and a move drag nothing.
+                                   f.L1.CurrentCell = Nothing
+                                   Raise(f, "L1_MouseDown", f.L1, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                                   Raise(f, "L1_MouseMove", f.L1, New MouseEventArgs(MouseButtons.Left, 0, 1, 1, 0))
                                    f.L1.CurrentCell = RowOf(f.L1, man).Cells("L1_FMT1")
                                    ' An earlier drag inside a weekend left its own source and person behind.
                                    Dim h As Long = GetNewDDHandle()
@@ -180,6 +186,31 @@ Public Class MainTests
                                           cDnd.GetType().GetField("tracking", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(cDnd, False)
                                       End Sub))
         Assert.Equal(man, CLng(Cell("SELECT PersonID FROM talklink WHERE WeekendID = @p0", w)))
+    End Sub
+
+    <Fact>
+    Public Sub AListAskedForWhileTheServerIsDownLoadsOnceItIsBack()
+        Dim cUp As String = Tag("Back ")
+        Exec("INSERT INTO weekends (Description, DateStart, Completed) VALUES (@p0, '2027-03-05', 0)", cUp)
+        Const cDown As String = "Server=127.0.0.1;Port=1;Database=fenvorix_db;SSL Mode=None;"
+        Dim cRows As New List(Of String), cPhoto As Boolean
+        OnMain(OnForm(Of Main)(Sub(f)
+                                   dbCon.ConnectionString = cDown
+                                   photoCon.ConnectionString = cDown
+                                   f.MenuTree.SelectedNode = Leaf(f, 0, 1)
+                               End Sub, Function(f) f.L1.DataSource IsNot Nothing),
+               Answer("OK"),
+               OnForm(Of Main)(Sub(f) PICCon()),
+               Answer("OK"),
+               OnForm(Of Main)(Sub(f)
+                                   dbCon.ConnectionString = My.MySettings.Default.DbConnection
+                                   photoCon.ConnectionString = My.MySettings.Default.DbConnection
+                                   cPhoto = PICCon()
+                                   f.MenuTree.SelectedNode = Leaf(f, 0, 0)
+                                   cRows.AddRange(f.L1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("L1_FMT1").Value)))
+                               End Sub))
+        Assert.True(cPhoto)
+        Assert.Contains(cUp, cRows)
     End Sub
 
     <Fact>

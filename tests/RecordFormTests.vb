@@ -64,12 +64,18 @@ Public Class RecordFormTests
              OnForm(Of EditPerson)(Sub(f)
                                        f.EditB.PerformClick()
                                        TypeIn(f.City, "Ogdenville")
+                                       TypeIn(f.Zip, "12345-6789-0123-4567")   ' too long for the column: this save fails
                                        cApply = f.ApplyB.Enabled
+                                       f.OkB.PerformClick()
+                                   End Sub),
+             Answer("Yes"), Answer("OK"),
+             OnForm(Of EditPerson)(Sub(f)
+                                       TypeIn(f.Zip, "49007")
                                        f.OkB.PerformClick()
                                    End Sub),
              Answer("Yes"), Answer("OK"))
         Assert.True(cApply)
-        Assert.Equal("Ogdenville", Cell("SELECT City FROM people WHERE RecID = @p0", cID))
+        Assert.Equal("Ogdenville 49007", Cell("SELECT CONCAT_WS(' ', City, Zip) FROM people WHERE RecID = @p0", cID))
         Dim cCity As String = "", cGender As Object = Nothing
         OnUi(Sub() ReopenDialog("EditPerson", cID.ToString, True),
              OnForm(Of EditPerson)(Sub(f)
@@ -113,6 +119,8 @@ Public Class RecordFormTests
              OnNamed(cForm, Sub(f)
                                 CType(Find(f, "TabControl1"), TabControl).SelectedIndex = cTab
                                 Dim cGrid As DataGridView = Find(f, cList)
+                                cGrid.CurrentCell = Nothing       ' no row: nothing opens
+                                Raise(cGrid, "DoubleClick", EventArgs.Empty)
                                 cGrid.CurrentCell = cGrid.Rows(0).Cells(cList & "_FMT1")
                                 Raise(cGrid, "DoubleClick", EventArgs.Empty)
                             End Sub),
@@ -140,6 +148,10 @@ Public Class RecordFormTests
              OnForm(Of EditPerson)(Sub(f)
                                        f.TabControl1.SelectedIndex = 2
                                        f.L3.CurrentCell = f.L3.Rows(0).Cells("L3_FMT1")
+                                       ' A click on the X column's header (row -1), handed to the handler as .NET raises it, removes nothing.
+                                       GetType(EditPerson).GetMethod("GetButtonID", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.L3, New DataGridViewCellEventArgs(5, -1)})
+                                   End Sub),
+             OnForm(Of EditPerson)(Sub(f)
                                        Try
                                            Raise(f.L3, "CellClick", New DataGridViewCellEventArgs(5, 0))
                                        Catch ex As Exception
@@ -208,11 +220,31 @@ Public Class RecordFormTests
         Dim cName As String = Tag("n")
         OnUi(Sub() ReopenDialog(cForm, "", True),
              OnNamed(cForm, Sub(f)
+                                TypeIn(Find(f, cBox), "")
+                                CType(Find(f, "OkB"), Button).PerformClick()
+                            End Sub),
+             Answer("Yes"), Answer("OK"),
+             OnNamed(cForm, Sub(f)
                                 TypeIn(Find(f, cBox), cName)
                                 CType(Find(f, "ApplyB"), Button).PerformClick()
                             End Sub),
              Answer("OK"), OnNamed(cForm, Sub(f) f.Close()))
         Assert.Equal(cDefault, Exec(cCheck, cName))
+        Assert.Equal("Must specify a Name before saving record", Messages(Messages.Count - 2))
+    End Sub
+
+    <Theory>
+    <InlineData("EditParish", "ParishName")>
+    <InlineData("EditPosition", "PositionName")>
+    Public Sub WithoutTheEditRightANewRecordOpensLocked(cForm As String, cBox As String)
+        LoginAs(AccView)
+        Dim cLocked As Boolean
+        OnUi(Sub() ReopenDialog(cForm, "", True),
+             OnNamed(cForm, Sub(f)
+                                cLocked = CType(Find(f, cBox), TextBox).ReadOnly
+                                f.Close()
+                            End Sub))
+        Assert.True(cLocked)
     End Sub
 
     <Theory>

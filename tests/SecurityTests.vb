@@ -62,6 +62,12 @@ Public Class SecurityTests
         Dim cName As String = Tag("g")
         OnUi(Sub() ReopenDialog("EditGroup", "", True),
              OnForm(Of EditGroup)(Sub(f)
+                                      Type(f.GroupDesc, "Editors")
+                                      f.OkB.Select()
+                                      f.OkB.PerformClick()
+                                  End Sub),
+             Answer("Yes"), Answer("OK"),
+             OnForm(Of EditGroup)(Sub(f)
                                       Type(f.GroupName, cName)
                                       Type(f.GroupDesc, "Editors")
                                       f.COpt2.Checked = True
@@ -71,6 +77,7 @@ Public Class SecurityTests
                                   End Sub),
              Answer("OK"), OnForm(Of EditGroup)(Sub(f) f.Close()))
         Assert.Equal("Changes to record successfully saved.", Messages.Last())
+        Assert.Equal("Must specify a Name before saving record", Messages(Messages.Count - 2))
         Dim cID As Long = CLng(Cell("SELECT GroupID FROM groupings WHERE GroupName = @p0 AND GroupDesc = 'Editors'", cName))
         Assert.Equal(AccModify Or AccSecurity, CLng(Cell("SELECT GroupLevel FROM groupings WHERE GroupID = @p0", cID)))
 
@@ -137,7 +144,6 @@ Public Class SecurityTests
                                                   f.OkB.PerformClick()
                                               End Sub),
              Answer("Yes"), Answer("OK"),
-             OnForm(Of EditGroup)(Sub(f) f.AddMemberB.PerformClick()),
              OnForm(Of AddUserOrGroupToGroup)(Sub(f)
                                                   Pick(f.UserID, cPerson)
                                                   f.ApplyB.Select()
@@ -177,7 +183,6 @@ Public Class SecurityTests
                                             f.OkB.PerformClick()
                                         End Sub),
              Answer("Yes"), Answer("OK"),
-             OnForm(Of EditGroup)(Sub(f) f.JoinGroupB.PerformClick()),
              OnForm(Of AddGroupToGroup)(Sub(f)
                                             Pick(f.GroupJoinID, cTop)
                                             f.ApplyB.Select()
@@ -205,14 +210,13 @@ Public Class SecurityTests
                                            cFor = f.UserID.SelectedValue
                                            f.OkB.PerformClick()
                                        End Sub),
-             Answer("Yes"), Answer("OK"))
-        Assert.Equal("Must specify a Group before saving record", Messages.Last())
-        OnUi(Sub() ReopenDialog("AddGroupToUser", cPerson.ToString, True),
+             Answer("Yes"), Answer("OK"),
              OnForm(Of AddGroupToUser)(Sub(f)
                                            Pick(f.GroupJoinID, cGroup)
                                            f.ApplyB.PerformClick()
                                        End Sub),
              Answer("OK"))
+        Assert.Contains("Must specify a Group before saving record", Messages)
         Assert.Equal(cPerson, CLng(cFor))
         Assert.Equal(1L, Exec("SELECT COUNT(*) FROM grouplink WHERE UserID = @p0 AND GroupJoinID = @p1", cPerson, cGroup))
     End Sub
@@ -330,6 +334,14 @@ Public Class SecurityTests
         Dim cName As String = Tag("u")
         Dim cID As Long = NewUser(cName, "secret1", AccView)
         Exec("UPDATE people SET PwdChangeLogin = 1 WHERE RecID = @p0", cID)
+        ' Cancelled, the change ends the program before Main is shown.
+        Dim cShown As Boolean = True
+        OnUi(Sub()
+                 Dim cMain As Main = Forms.Main
+                 cMain.Show()
+                 cShown = Not cMain.IsDisposed AndAlso cMain.Visible
+             End Sub, TypeLogin(cName, "secret1"), Answer("OK"), OnForm(Of PwdChange)(Sub(f) f.Cancel_Button.PerformClick()))
+        Assert.False(cShown)
         OnUi(Sub() Forms.Main.Show(), TypeLogin(cName, "secret1"), Answer("OK"),
              OnForm(Of PwdChange)(Sub(f) TryPwd(f, "secret1", "secret2", "secret2")),
              Answer("OK"), OnForm(Of Main)(Sub(f) f.Refresh(), Function(f) f.L1.DataSource IsNot Nothing))

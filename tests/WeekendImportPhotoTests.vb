@@ -64,6 +64,14 @@ Public Class WeekendImportPhotoTests
     End Function
 
     ' A step that accepts the next print dialog (on the default printer).
+    Private Shared Function CancelFile() As Func(Of Form, Boolean)
+        Return Function(cF As Form)
+                   If Not TypeOf DialogOf(cF) Is FileDialog Then Return False
+                   cF.BeginInvoke(New MethodInvoker(AddressOf cF.Close))
+                   Return True
+               End Function
+    End Function
+
     Private Shared Function PrintOk() As Func(Of Form, Boolean)
         Return Function(cF As Form)
                    Dim cDlg As Object = DialogOf(cF)
@@ -127,10 +135,15 @@ Public Class WeekendImportPhotoTests
         Dim wID As Long = Exec("INSERT INTO weekends (Description, WeekendGender) VALUES (@p0, 2)", cLast)
         Dim cFile As String = Path.Combine(NewFolder(), "Cands.xlsx")
         WriteXlsx(cFile, Rows(pID & ":St. Test", cLast))
-        Dim nListed As Integer, nProg As Integer
+        Dim nListed As Integer, nProg As Integer, cImporting As Boolean = True
         OnUi(OpenWeekend(wID),
              OnForm(Of EditWeekend)(Sub(f)
                                         f.TabControl1.SelectedIndex = 2
+                                        f.ImportXlB.PerformClick()
+                                    End Sub),
+             CancelFile(),
+             OnForm(Of EditWeekend)(Sub(f)
+                                        cImporting = f.ImportLab.Visible
                                         f.ImportXlB.PerformClick()
                                     End Sub),
              ChooseFile(cFile), Answer("OK"),
@@ -141,6 +154,7 @@ Public Class WeekendImportPhotoTests
         Assert.Equal(Expected(pID, cLast), Stored(wID))
         Assert.Equal(3, nListed)
         Assert.Equal(67, nProg)
+        Assert.False(cImporting)
         Assert.Contains("successfully imported", Messages.Last())
     End Sub
 
@@ -203,6 +217,9 @@ Public Class WeekendImportPhotoTests
         Dim aPhoto() As Byte = Nothing
         Dim wID As Long = WeekendWithPhoto(aPhoto)
         Dim cOut As String = Path.Combine(NewFolder(), "out.jpg")
+        ' A weekend without a photo has nothing to export: no file is asked for.
+        Dim wNone As Long = Exec("INSERT INTO weekends (Description) VALUES (@p0)", Tag("N"))
+        OnUi(OpenWeekend(wNone), OnPhotoTab(Function(f) f.ExportB), OnForm(Of EditWeekend)(Sub(f) f.Close()))
         OnUi(OpenWeekend(wID), OnPhotoTab(Function(f) f.ExportB), ChooseFile(cOut), Answer("OK"))
         Assert.StartsWith("File saved successfuly!", Messages.Last())
         Assert.Equal(aPhoto, File.ReadAllBytes(cOut))

@@ -260,6 +260,11 @@ Public Class WeekendTests
         Dim cFx As New List(Of DragDropEffects)
         OnWeekend(wID.ToString,
                   OnForm(Of EditWeekend)(Sub(f)
+                                             ' A press and a move over the empty team and candidate lists drag nothing.
+                                             For Each cList As DataGridView In {f.L1, f.L3}
+                                                 GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(cList, {New MouseEventArgs(MouseButtons.Left, 1, 5, 30, 0)})
+                                                 GetType(Control).GetMethod("OnMouseMove", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(cList, {New MouseEventArgs(MouseButtons.Left, 0, 9, 34, 0)})
+                                             Next
                                              DragFromMain(pID)
                                              cFx.Add(Drop(f.L1, pID.ToString))
                                              DragFromMain(pID)
