@@ -61,6 +61,21 @@ Public Class AssignmentFormTests
         Return cGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) CLng(r.Cells("F_ID").Value) = cID)
     End Function
 
+    ''' <summary>On a new record nothing is chosen yet, and its Go buttons open nothing.</summary>
+    Private Shared Sub GoButtonsOpenNothingOnANew(Of T As Form)(cButtons As Func(Of T, Button()))
+        Dim cOpened As Integer = -1
+        OnUi(Sub() ReopenDialog(GetType(T).Name, "", True),
+             OnForm(Of T)(Sub(f)
+                              Dim cBefore As Integer = Application.OpenForms.Count
+                              For Each cB As Button In cButtons(f)
+                                  cB.PerformClick()
+                              Next
+                              cOpened = Application.OpenForms.Count - cBefore
+                              f.Close()
+                          End Sub))
+        Assert.Equal(0, cOpened)
+    End Sub
+
     ' ---- EditServed ----
 
     <Fact>
@@ -127,18 +142,7 @@ Public Class AssignmentFormTests
         Dim cWk = Weekend(), cP = Person("S")
         Dim cID = Served(cWk, cP, 4)
         Dim cOpened As New List(Of String)
-        ' On a new assignment nothing is chosen yet, and the buttons open nothing.
-        OnUi(Sub() ReopenDialog("EditServed", "", True),
-             OnForm(Of EditServed)(Sub(f)
-                                       Dim cBefore As Integer = Application.OpenForms.Count
-                                       f.GoWeekend.PerformClick()
-                                       f.GoPerson.PerformClick()
-                                       f.GoPosition.PerformClick()
-                                       cOpened.Add(CStr(Application.OpenForms.Count - cBefore))
-                                       f.Close()
-                                   End Sub))
-        Assert.Equal("0", cOpened.Single())
-        cOpened.Clear()
+        GoButtonsOpenNothingOnANew(Of EditServed)(Function(f) {f.GoWeekend, f.GoPerson, f.GoPosition})
         OnUi(Sub() Open("EditServed", cID),
              OnForm(Of EditServed)(Sub(f) f.GoWeekend.PerformClick()),
              OnForm(Of EditWeekend)(Sub(f)
@@ -194,18 +198,7 @@ Public Class AssignmentFormTests
         Dim cID = Exec("INSERT INTO talklink (WeekendID, PersonID, TalkID) VALUES (@p0, @p1, 14)", cWk, cP)
         Dim cOpened As New List(Of String)
         Dim cTalkG = Function() CType(FrmPoint("EditTalkG"), EditTalkG)
-        ' On a new assignment nothing is chosen yet, and the buttons open nothing.
-        OnUi(Sub() ReopenDialog("EditTalkG", "", True),
-             OnForm(Of EditTalkG)(Sub(f)
-                                      Dim cBefore As Integer = Application.OpenForms.Count
-                                      f.GoTalk.PerformClick()
-                                      f.GoPerson.PerformClick()
-                                      f.GoWeekend.PerformClick()
-                                      cOpened.Add(CStr(Application.OpenForms.Count - cBefore))
-                                      f.Close()
-                                  End Sub))
-        Assert.Equal("0", cOpened.Single())
-        cOpened.Clear()
+        GoButtonsOpenNothingOnANew(Of EditTalkG)(Function(f) {f.GoTalk, f.GoPerson, f.GoWeekend})
         OnUi(Sub() Open("EditTalkG", cID),
              OnForm(Of EditTalkG)(Sub(f) f.GoTalk.PerformClick()),
              OnForm(Of EditTalk)(Sub(f)
