@@ -2,7 +2,7 @@ Imports MySqlConnector
 Imports System.Text
 
 Public Class ActiveDx
-    Private Structure xLoginx
+    Private Structure LoginInfo
         Public UserID As Long
         Public UserName As String
         Public UserFull As String
@@ -25,7 +25,7 @@ Public Class ActiveDx
         Public GrpLkp As Dictionary(Of String, Long)
     End Structure
     Private Const MaxAuth As Short = 10
-    Dim cLogin As xLoginx
+    Dim cLogin As LoginInfo
 
     Public Property UserName As String
         Get
@@ -164,7 +164,7 @@ Public Class ActiveDx
         cLogin.LoginTries = 0
     End Sub
     Public Function Authenticate(ByVal UNam As String, ByVal PwdT As String) As Int16
-        Dim MyRec As New XRecx
+        Dim MyRec As New TableRecord
         Dim tPWD As String
 
         'FROM USERNAME GET USERID
@@ -182,7 +182,7 @@ Public Class ActiveDx
                 Call ClearLogin()
                 Return 2
             Else
-                MyRec = SetClusterValue(MyRec, "Locked", False)
+                MyRec = SetFieldValue(MyRec, "Locked", False)
                 MyRec.ModFlag = True
                 MyRec = SaveRec(MyRec)
             End If
@@ -207,8 +207,8 @@ Public Class ActiveDx
             cLogin.LoginTries += 1
             If cLogin.LoginTries >= 3 Then
                 If MyRec.dFields(0).fData <> 0 Then
-                    MyRec = SetClusterValue(MyRec, "Locked", True)
-                    MyRec = SetClusterValue(MyRec, "LockDate", Date.Now)
+                    MyRec = SetFieldValue(MyRec, "Locked", True)
+                    MyRec = SetFieldValue(MyRec, "LockDate", Date.Now)
                     MyRec.ModFlag = True
                     MyRec = SaveRec(MyRec)
                 End If
@@ -218,7 +218,7 @@ Public Class ActiveDx
         MyRec = Nothing
     End Function
     Public Function PasswordChange() As Int16
-        Dim MyRec As New XRecx
+        Dim MyRec As New TableRecord
         'CHECK CPWD AGAINST EXISTING PWD
         'VERIFY NPWD LENGTH
         'VERIFY NPWD/VPWC MATCH
@@ -239,8 +239,8 @@ Public Class ActiveDx
                     MyRec = SetRec(MyRec)
                     .dFields(0).fData = cLogin.UserID
                     MyRec = LoadRec(MyRec)
-                    MyRec = SetClusterValue(MyRec, "Pwd", EncryptPwd(cLogin.Npwd, cLogin.UserID))
-                    MyRec = SetClusterValue(MyRec, "PwdChangeLogin", False)
+                    MyRec = SetFieldValue(MyRec, "Pwd", EncryptPwd(cLogin.Npwd, cLogin.UserID))
+                    MyRec = SetFieldValue(MyRec, "PwdChangeLogin", False)
                     MyRec.ModFlag = True
                     MyRec = SaveRec(MyRec)
                     ' The password held for this login changes only once the database holds it.
@@ -359,7 +359,7 @@ Public Class ActiveDx
         Dim h2 As New Security.Cryptography.SHA384Managed
         EncryptPwd = Convert.ToBase64String(h2.ComputeHash(h))
     End Function
-    Private Function LoadUID(ByVal cRec As XRecx, ByVal mField As String, ByVal mVal As String) As XRecx
+    Private Function LoadUID(ByVal cRec As TableRecord, ByVal mField As String, ByVal mVal As String) As TableRecord
 
         Dim ds As New DataSet
         Dim SQLmsg As String

@@ -6,7 +6,7 @@ Public Class AddGroupToGroup
     Private ReadOnly DefHeader As String = "New Record"
     Private ReadOnly RecHeader As String = "Security Group Assignment"
     Dim cRst As New DataSet
-    Dim cRec As XRecx
+    Dim cRec As TableRecord
 
     Private Sub AddGroupToGroup_Load(sender As Object, e As EventArgs) Handles Me.Load
         Icon = New Icon(Me.GetType(), "Lock3.ico")
@@ -24,8 +24,8 @@ Public Class AddGroupToGroup
         cRec = LoadRec(cRec)
         ' The caller passes the owning group's ID in Text. It must be read here, before ShowRecord
         ' replaces Text with a header.
-        cRec = SetClusterValue(cRec, "GroupID", CInt(Text))
-        cRec = SetClusterValue(cRec, "GroupJoinID", 0)
+        cRec = SetFieldValue(cRec, "GroupID", CInt(Text))
+        cRec = SetFieldValue(cRec, "GroupJoinID", 0)
         ' Unlocking runs before ShowRecord, which attaches the Validated handlers that copy
         ' control values back into cRec.
         EditB_Click(sender, e)
@@ -117,7 +117,7 @@ Public Class AddGroupToGroup
                 cName = CType(sender, CheckedListBox).Name
                 cValue = CType(sender, CheckedListBox).SelectedIndex
         End Select
-        cRec = SetClusterValue(cRec, cName, cValue)
+        cRec = SetFieldValue(cRec, cName, cValue)
         SaveInfo()
     End Sub
 

@@ -3,7 +3,7 @@ Public Class AddGroupToUser
     Private DefHeader As String = "New Record"
     Private RecHeader As String = "Security Group Assignment"
     Private cRst As New DataSet
-    Private cRec As XRecx
+    Private cRec As TableRecord
 
     '*--------------------------------------*
     '*      Form Load Operations            *
@@ -18,7 +18,7 @@ Public Class AddGroupToUser
         cRec = SetRec(cRec)
 
         ' The caller passes the user ID in the form's Text. It has to be read here and in the
-        ' SetClusterValue call below, before ShowRecord replaces Text with the header. A
+        ' SetFieldValue call below, before ShowRecord replaces Text with the header. A
         ' non-numeric value makes that CInt call throw.
         If String.IsNullOrEmpty(Text) Then
             CritMess("Unable to add Security Group!!", 2211, "No UserID Specified!")
@@ -31,9 +31,9 @@ Public Class AddGroupToUser
         cRec = LoadRec(cRec)
 
         ' If no values are initiated, set starting values for the record
-        cRec = SetClusterValue(cRec, "UserID", CInt(Text))
+        cRec = SetFieldValue(cRec, "UserID", CInt(Text))
         ' 0 matches the placeholder row's ID. ApplyB_Click treats it as "no group chosen".
-        cRec = SetClusterValue(cRec, "GroupJoinID", 0)
+        cRec = SetFieldValue(cRec, "GroupJoinID", 0)
         ' Unlocks the controls now when editing is allowed. Otherwise the Edit button stays
         ' disabled.
         EditB_Click(sender, e)
@@ -145,7 +145,7 @@ Public Class AddGroupToUser
                 ColName = CType(sender, ListBox).Name
                 ColValue = CType(sender, CheckedListBox).SelectedIndex
         End Select
-        cRec = SetClusterValue(cRec, ColName, ColValue)
+        cRec = SetFieldValue(cRec, ColName, ColValue)
 
         ' Any Validated event marks the record modified, even if the value did not change.
         SaveInfo()

@@ -5,7 +5,7 @@ Public Class AddUserOrGroupToGroup
     Private DefHeader As String = "New Record"
     Private RecHeader As String = "Security Group Assignment"
     Private cRst As New DataSet
-    Private cRec As XRecx
+    Private cRec As TableRecord
 
     Private Sub AddUserOrGroupToGroup_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' This returns before any record setup when the user lacks the right, so nothing is
@@ -31,9 +31,9 @@ Public Class AddUserOrGroupToGroup
         cRec = LoadRec(cRec)
         ' The group being joined comes from the form's Text. CInt needs it to be numeric. GroupID
         ' and UserID start at 0, meaning nothing chosen.
-        cRec = SetClusterValue(cRec, "GroupJoinID", CInt(Me.Text))
-        cRec = SetClusterValue(cRec, "GroupID", 0)
-        cRec = SetClusterValue(cRec, "UserID", 0)
+        cRec = SetFieldValue(cRec, "GroupJoinID", CInt(Me.Text))
+        cRec = SetFieldValue(cRec, "GroupID", 0)
+        cRec = SetFieldValue(cRec, "UserID", 0)
         ' This unlocks the controls before they are filled. In read-only mode it only disables the
         ' Edit button.
         EditB_Click(sender, e)
@@ -129,7 +129,7 @@ Public Class AddUserOrGroupToGroup
         End Select
 
         ' The control name is used as the field key, so it must match a dLookup entry.
-        cRec = SetClusterValue(cRec, uName, uValue)
+        cRec = SetFieldValue(cRec, uName, uValue)
         SaveInfo()
 
     End Sub
@@ -273,8 +273,8 @@ Public Class AddUserOrGroupToGroup
             MsgBox("Select only one (Person or Group) to add to this Group.", MsgBoxStyle.Exclamation, "Peron and Group can not be specified together.")
             UserID.SelectedValue = 0
             GroupID.SelectedValue = 0
-            cRec = SetClusterValue(cRec, "UserID", 0)
-            cRec = SetClusterValue(cRec, "GroupID", 0)
+            cRec = SetFieldValue(cRec, "UserID", 0)
+            cRec = SetFieldValue(cRec, "GroupID", 0)
             UserID.Focus()
             Exit Sub
         End If

@@ -2,15 +2,15 @@ Imports System.Data.OleDb
 Imports MySqlConnector
 
 Module CustomMod
-    Structure XRecx
+    Structure TableRecord
         Dim TableName As String
         Dim FieldCount As Integer
         Dim ModFlag As Boolean
-        Dim dFields() As XDtpx
+        Dim dFields() As RecordField
         Dim dLookup As Dictionary(Of String, Integer)
     End Structure
 
-    Structure XDtpx
+    Structure RecordField
         Dim fData As Object
         Dim FName As String
         Dim fType As String
@@ -18,13 +18,13 @@ Module CustomMod
         Dim ModFlag As Boolean
     End Structure
 
-    Structure XDDx
+    Structure DragDropState
         Dim MouseDown As Boolean
         Dim ValueText As String
         Dim ValueLong As Long
     End Structure
 
-    Structure XEditUBx
+    Structure EditModeState
         Dim EditAllowed As Boolean
         Dim EditingMode As Boolean
     End Structure
@@ -38,13 +38,13 @@ Module CustomMod
     Public dbDs As DataSet
     Public dbDa As MySqlDataAdapter
     Public AdX As ActiveDx
-    Public dRec As XRecx
-    Public SysEditMode As XEditUBx
-    Private ModRec As XRecx
+    Public dRec As TableRecord
+    Public SysEditMode As EditModeState
+    Private ModRec As TableRecord
     Public MimeLookup As Dictionary(Of String, Integer)
     Public xDebugMode As Boolean
     Public cLgn As DialogResult
-    Public ddGroup() As XDDx
+    Public ddGroup() As DragDropState
 
     Public Function SysInit() As Integer
         On Error GoTo L1
@@ -215,7 +215,7 @@ L1:
         If dbCon.State = ConnectionState.Open Then dbCon.Close()
     End Function
 
-    Public Function SetRec(cRec As XRecx) As XRecx
+    Public Function SetRec(cRec As TableRecord) As TableRecord
         Dim nRecDs As New DataSet
         Dim nRecDa As New MySqlDataAdapter
         Dim Idx As Integer
@@ -247,7 +247,7 @@ L1:
         If dbCon.State = ConnectionState.Open Then dbCon.Close()
     End Function
 
-    Public Function SetPhoto(cRec As XRecx) As XRecx
+    Public Function SetPhoto(cRec As TableRecord) As TableRecord
         Dim nRecDs As New DataSet
         Dim nRecDa As New MySqlDataAdapter
         Dim Idx As Integer
@@ -279,7 +279,7 @@ L1:
         If photoCon.State = ConnectionState.Open Then photoCon.Close()
     End Function
 
-    Public Function LoadRec(cRec As XRecx) As XRecx
+    Public Function LoadRec(cRec As TableRecord) As TableRecord
         Dim RecDs As New DataSet
         Dim RecDa As New MySqlDataAdapter
         LoadRec = cRec
@@ -330,23 +330,23 @@ L1:
 
     End Function
 
-    Public Function FindRec(cRec As XRecx) As XRecx
+    Public Function FindRec(cRec As TableRecord) As TableRecord
         Dim Qstr As String = "SELECT * FROM " + cRec.TableName + " WHERE " + cRec.dFields(0).FName + " = " + CStr(cRec.dFields(0).fData)
         cRec.dFields(0).fData = 0
         Return FindTheRec(cRec, Qstr)
     End Function
 
-    Public Function FindRec(cRec As XRecx, cField As String, cValue As String) As XRecx
+    Public Function FindRec(cRec As TableRecord, cField As String, cValue As String) As TableRecord
         Dim Qstr As String = "SELECT * FROM " + cRec.TableName + " WHERE " + cField + " = '" + Replace(Replace(cValue, "\", "\\"), "'", "''") + "'"
         Return FindTheRec(cRec, Qstr)
     End Function
 
-    Public Function FindRec(cRec As XRecx, cField As String, cValue As Long) As XRecx
+    Public Function FindRec(cRec As TableRecord, cField As String, cValue As Long) As TableRecord
         Dim Qstr As String = "SELECT * FROM " + cRec.TableName + " WHERE " + cField + " = " + CStr(cValue)
         Return FindTheRec(cRec, Qstr)
     End Function
 
-    Public Function FindTheRec(cRec As XRecx, sQlst As String) As XRecx
+    Public Function FindTheRec(cRec As TableRecord, sQlst As String) As TableRecord
         Dim RecDs As New DataSet
         Dim RecDa As New MySqlDataAdapter
 
@@ -397,7 +397,7 @@ L1:
 
     End Function
 
-    Public Function LoadPhoto(cRec As XRecx) As XRecx
+    Public Function LoadPhoto(cRec As TableRecord) As TableRecord
         Dim RecDs As New DataSet
         Dim RecDa As New MySqlDataAdapter
         LoadPhoto = cRec
@@ -448,9 +448,9 @@ L1:
 
     End Function
 
-    Public Function SetClusterValue(cRec As XRecx, cFNam As String, cValue As Object) As XRecx
-        SetClusterValue = cRec
-        With SetClusterValue
+    Public Function SetFieldValue(cRec As TableRecord, cFNam As String, cValue As Object) As TableRecord
+        SetFieldValue = cRec
+        With SetFieldValue
             If .dLookup.ContainsKey(cFNam) Then
                 If .dFields(.dLookup(cFNam)).fData Is Nothing Then
                     .dFields(.dLookup(cFNam)).fData = cValue
@@ -473,7 +473,7 @@ L1:
         End With
     End Function
 
-    Public Function SaveRec(cRec As XRecx) As XRecx
+    Public Function SaveRec(cRec As TableRecord) As TableRecord
         Dim SQryStr As String = String.Empty
         Dim Idx As Integer
         SaveRec = cRec
@@ -569,18 +569,18 @@ L1:
         StoreNewCandidate = False
         If cCandLink = 0 Then Return False
         Try
-            Dim pRec As XRecx = New XRecx
+            Dim pRec As TableRecord = New TableRecord
 
             pRec.TableName = "weekendpositions"
             pRec.dLookup = New Dictionary(Of String, Integer)
             pRec = SetRec(pRec)
-            pRec = SetClusterValue(pRec, "WeekendID", cRecID)
-            pRec = SetClusterValue(pRec, "PersonID", cCandLink)
-            pRec = SetClusterValue(pRec, "PositionID", 13)
+            pRec = SetFieldValue(pRec, "WeekendID", cRecID)
+            pRec = SetFieldValue(pRec, "PersonID", cCandLink)
+            pRec = SetFieldValue(pRec, "PositionID", 13)
             pRec.dFields(0).fData = 0
             pRec = SaveRec(pRec)
             If pRec.dFields(0).fData = 0 Then CritMess("Error linking Candidate Record to Weekend", 224, "Error In Link")
-            pRec = New XRecx
+            pRec = New TableRecord
 
         Catch ex As Exception
             CritMess(Err.Description, Err.Number, "Error in StoreNewCandidate")
@@ -592,39 +592,39 @@ L1:
         If cTable = "" Then Exit Function
         ' Set Table, if necessary
         Dim tLink As Long
-        Dim dTab As XRecx = New XRecx
+        Dim dTab As TableRecord = New TableRecord
 
         dTab.TableName = "weekendtables"
         dTab.dLookup = New Dictionary(Of String, Integer)
         dTab = SetRec(dTab)
         dTab = FindRec(dTab, "(WeekendID = " + cWeekend.ToString + ") AND TableNam", cTable)
         If dTab.dFields(0).fData = 0 Then
-            dTab = SetClusterValue(dTab, "TableNam", cTable)
-            dTab = SetClusterValue(dTab, "WeekendID", cWeekend)
+            dTab = SetFieldValue(dTab, "TableNam", cTable)
+            dTab = SetFieldValue(dTab, "WeekendID", cWeekend)
             dTab = SaveRec(dTab)
             If dTab.dFields(0).fData = 0 Then Exit Function
         End If
         tLink = dTab.dFields(0).fData
 
         dTab.dLookup = Nothing
-        dTab = New XRecx
+        dTab = New TableRecord
 
-        Dim dMem As XRecx = New XRecx
+        Dim dMem As TableRecord = New TableRecord
 
         dMem.dLookup = New Dictionary(Of String, Integer)
         dMem.TableName = "tblassignment"
         dMem = SetRec(dMem)
-        dMem = SetClusterValue(dMem, "WeTableID", tLink)
-        dMem = SetClusterValue(dMem, "RecID", cPerson)
-        dMem = SetClusterValue(dMem, "Secretary", cSec)
-        dMem = SetClusterValue(dMem, "TableLeader", False)
-        dMem = SetClusterValue(dMem, "AttableID", 0)
+        dMem = SetFieldValue(dMem, "WeTableID", tLink)
+        dMem = SetFieldValue(dMem, "RecID", cPerson)
+        dMem = SetFieldValue(dMem, "Secretary", cSec)
+        dMem = SetFieldValue(dMem, "TableLeader", False)
+        dMem = SetFieldValue(dMem, "AttableID", 0)
         dMem = SaveRec(dMem)
         If dMem.dFields(0).fData <> 0 Then StoreNewTableAssignment = 1
 
     End Function
 
-    Public Function DeleteRec(cRec As XRecx) As XRecx
+    Public Function DeleteRec(cRec As TableRecord) As TableRecord
         DeleteRec = cRec
         With DeleteRec
             If Not SysEditMode.EditAllowed Then Exit Function
@@ -645,7 +645,7 @@ L1:
         End With
     End Function
 
-    Public Function SavePhoto(cRec As XRecx) As XRecx
+    Public Function SavePhoto(cRec As TableRecord) As TableRecord
         Dim SQryStr As String = String.Empty
         Dim Idx As Integer
         SavePhoto = cRec
@@ -997,8 +997,8 @@ L3:
     End Function
 
     Public Function StoreCandidate(xlDr As DataRow, cRecID As Long, gEnd As Short)
-        Dim pRec As XRecx = New XRecx
-        Dim dRec As XRecx = New XRecx
+        Dim pRec As TableRecord = New TableRecord
+        Dim dRec As TableRecord = New TableRecord
 
         pRec.TableName = "people"
         pRec.dLookup = New Dictionary(Of String, Integer)
@@ -1019,23 +1019,23 @@ L3:
         End Try
 
         If dRec.dFields(0).fData <> 0 Then
-            pRec = SetClusterValue(pRec, "ParishID", dRec.dFields(0).fData)
+            pRec = SetFieldValue(pRec, "ParishID", dRec.dFields(0).fData)
         Else
-            pRec = SetClusterValue(pRec, "ParishID", DBNull.Value)
+            pRec = SetFieldValue(pRec, "ParishID", DBNull.Value)
         End If
-        pRec = SetClusterValue(pRec, "Gender", gEnd)
+        pRec = SetFieldValue(pRec, "Gender", gEnd)
         Try
-            pRec = SetClusterValue(pRec, "FName", Nz(xlDr("FirstName")))
-            pRec = SetClusterValue(pRec, "LName", Nz(xlDr("LastName")))
-            pRec = SetClusterValue(pRec, "Spouse", Nz(xlDr("Spouse")))
-            pRec = SetClusterValue(pRec, "HPhone", Nz(xlDr("HomePhone")))
-            pRec = SetClusterValue(pRec, "CellPhone", Nz(xlDr("CellPhone")))
-            pRec = SetClusterValue(pRec, "WorkPhone", Nz(xlDr("WorkPhone")))
-            pRec = SetClusterValue(pRec, "Email", Nz(xlDr("Email")))
-            pRec = SetClusterValue(pRec, "Street", Nz(xlDr("Address")))
-            pRec = SetClusterValue(pRec, "City", Nz(xlDr("City")))
-            pRec = SetClusterValue(pRec, "StateID", 11)
-            pRec = SetClusterValue(pRec, "Zip", Nz(xlDr("Zip").ToString))
+            pRec = SetFieldValue(pRec, "FName", Nz(xlDr("FirstName")))
+            pRec = SetFieldValue(pRec, "LName", Nz(xlDr("LastName")))
+            pRec = SetFieldValue(pRec, "Spouse", Nz(xlDr("Spouse")))
+            pRec = SetFieldValue(pRec, "HPhone", Nz(xlDr("HomePhone")))
+            pRec = SetFieldValue(pRec, "CellPhone", Nz(xlDr("CellPhone")))
+            pRec = SetFieldValue(pRec, "WorkPhone", Nz(xlDr("WorkPhone")))
+            pRec = SetFieldValue(pRec, "Email", Nz(xlDr("Email")))
+            pRec = SetFieldValue(pRec, "Street", Nz(xlDr("Address")))
+            pRec = SetFieldValue(pRec, "City", Nz(xlDr("City")))
+            pRec = SetFieldValue(pRec, "StateID", 11)
+            pRec = SetFieldValue(pRec, "Zip", Nz(xlDr("Zip").ToString))
 
         Catch
             CritMess("Error reading data structure in candidate import file.", 3311&, "Error in StoreCandidate")

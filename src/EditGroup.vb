@@ -3,7 +3,7 @@ Public Class EditGroup
     Dim DefHeader As String = "New Record"
     Dim RecHeader As String = "Group ID# "
     Dim cRst As New DataSet
-    Dim cRec As XRecx
+    Dim cRec As TableRecord
     Dim COpts(10) As CheckBox
 
     ''' <summary>
@@ -110,7 +110,7 @@ Public Class EditGroup
         Next
     End Sub
     Private Sub GetBitFieldValue(sender As Object, e As EventArgs)
-        cRec = CustomMod.SetClusterValue(cRec, "GroupLevel", ReadBitField())
+        cRec = CustomMod.SetFieldValue(cRec, "GroupLevel", ReadBitField())
         SaveInfo()
     End Sub
     Private Sub ShowBitField()
@@ -162,7 +162,7 @@ Public Class EditGroup
         ' user holds right 256.
         Call EditB_Click(sender, e)
         If CustomMod.AdX.IsAuthorized(256) And CustomMod.SysEditMode.EditingMode Then
-            Dim lRec As CustomMod.XRecx = Nothing
+            Dim lRec As CustomMod.TableRecord = Nothing
             lRec.TableName = "grouplink"
             lRec.dLookup = New Dictionary(Of String, Integer)
             lRec = CustomMod.SetRec(lRec)
@@ -209,7 +209,7 @@ Public Class EditGroup
                 nName = CType(sender, DateTimePicker).Name
                 nVal = CType(sender, DateTimePicker).Value
         End Select
-        cRec = CustomMod.SetClusterValue(cRec, nName, nVal)
+        cRec = CustomMod.SetFieldValue(cRec, nName, nVal)
         Call SaveInfo()
     End Sub
     Private Sub SetCombos()

@@ -3,7 +3,7 @@ Public Class EditParish
     Dim DefHeader As String = "New Record"
     Dim RecHeader As String = "Parish ID# "
     Dim cRst As DataSet = New DataSet
-    Dim cRec As XRecx
+    Dim cRec As TableRecord
     ''' <summary>
     ''' Me.Text is the input from the caller: empty opens a new record, otherwise it must hold the
     ''' numeric record ID, which CLng converts below.
@@ -123,7 +123,7 @@ Public Class EditParish
                 cCntrlname = CType(sender, DateTimePicker).Name
                 cCntrlvalue = CType(sender, DateTimePicker).Value
         End Select
-        cRec = SetClusterValue(cRec, cCntrlname, cCntrlvalue)
+        cRec = SetFieldValue(cRec, cCntrlname, cCntrlvalue)
         Call SaveInfo()
     End Sub
     Private Sub SetCombos()
@@ -320,7 +320,7 @@ Public Class EditParish
     End Sub
 
     Public Sub SetEditingMode()
-        ' Edit is offered only when the user has EditCluster access and editing is allowed
+        ' Edit is offered only when the user has AccModify access and editing is allowed
         ' system-wide.
         Me.EditB.Enabled = (AdX.IsAuthorized(AccModify) _
             And SysEditMode.EditAllowed)

@@ -4,7 +4,7 @@ Public Class EditPerson
     Dim DefHeader As String = "New Record"
     Dim RecHeader As String = "Cursillista ID# "
     Dim cRst As New DataSet
-    Dim cRec As CustomMod.XRecx
+    Dim cRec As CustomMod.TableRecord
     Private Sub EditPerson_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = New System.Drawing.Icon(Me.GetType, "Lock3.ico")
         ' SetRec fills dFields and dLookup from TableName, so a fresh dictionary is set first.
@@ -123,7 +123,7 @@ Public Class EditPerson
         ' allowed and switched on.
         EditB_Click(sender, e)
         If CustomMod.SysEditMode.EditingMode Then
-            Dim FieldSet As New CustomMod.XRecx
+            Dim FieldSet As New CustomMod.TableRecord
             With FieldSet
                 .TableName = "grouplink"
                 .dLookup = New Dictionary(Of String, Integer)
@@ -162,7 +162,7 @@ Public Class EditPerson
             Case "CheckedListBox" : fldName = CType(sender, ListBox).Name : fVal = CType(sender, CheckedListBox).SelectedIndex
             Case "DateTimePicker" : fldName = CType(sender, DateTimePicker).Name : fVal = CType(sender, DateTimePicker).Value
         End Select
-        cRec = CustomMod.SetClusterValue(cRec, fldName, fVal)
+        cRec = CustomMod.SetFieldValue(cRec, fldName, fVal)
         SaveInfo()
     End Sub
     Private Sub SetCombos()
@@ -435,7 +435,7 @@ Public Class EditPerson
         ' The record key goes into EncryptPwd, so the stored value depends on the id. Pwd is set
         ' here by name because the control is not named after the field.
         Dim pVal As String = CustomMod.AdX.EncryptPwd(nPwd.Text, cRec.dFields(0).fData)
-        cRec = CustomMod.SetClusterValue(cRec, "Pwd", pVal)
+        cRec = CustomMod.SetFieldValue(cRec, "Pwd", pVal)
         SaveInfo()
     End Sub
     Private Sub SavePerson()

@@ -10,7 +10,7 @@ Public Class EditPosition
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     ''' SET RECORD CONTROLLER STRUCTURE
     ''' 
-    Dim cRec As XRecx
+    Dim cRec As TableRecord
 
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     ''' SET DATA RECORD
@@ -143,7 +143,7 @@ Public Class EditPosition
                 cValue = CType(sender, DateTimePicker).Value
             Case Else
         End Select
-        cRec = SetClusterValue(cRec, cName, cValue)
+        cRec = SetFieldValue(cRec, cName, cValue)
         SaveInfo()
     End Sub
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''

@@ -7,7 +7,7 @@ Public Class EditServed
 
     Private cRst As New DataSet
 
-    Dim cRec As XRecx
+    Dim cRec As TableRecord
     Private Sub EditServed_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = New Icon(Me.GetType(), "Lock3.ico")
         cRec.TableName = TableName
@@ -138,7 +138,7 @@ Public Class EditServed
                 ' For a CheckedListBox, only the selected index is stored, not the checked items.
                 cTempV = (CType(sender, CheckedListBox)).SelectedIndex
         End Select
-        cRec = SetClusterValue(cRec, cTemp, cTempV)
+        cRec = SetFieldValue(cRec, cTemp, cTempV)
         Call SaveInfo()
     End Sub
 

@@ -24,7 +24,7 @@ Public Class EditTable
     End Property
     Private cRst As New DataSet
 
-    Private cRec As XRecx
+    Private cRec As TableRecord
     Private Sub EditTable_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = New Icon(Me.GetType, "Lock3.ico")
         cRec.TableName = TableName
@@ -172,7 +172,7 @@ Public Class EditTable
         ' F_ID is tblassignment.AttableID, taken from the SetPage0 query.
         Dim cX As Long = cRow.Cells("F_ID").Value
         Dim cY As Long = tS.Tag
-        Dim cR As New XRecx
+        Dim cR As New TableRecord
         With cR
             .dLookup = New Dictionary(Of String, Integer)
             .TableName = "tblassignment"
@@ -185,9 +185,9 @@ Public Class EditTable
                 Case 1
                     ' Not flips the stored flag, so choosing the item twice restores the original
                     ' role.
-                    cR = SetClusterValue(cR, "Secretary", Not (cR.dFields(cR.dLookup("Secretary")).fData))
+                    cR = SetFieldValue(cR, "Secretary", Not (cR.dFields(cR.dLookup("Secretary")).fData))
                 Case 2
-                    cR = SetClusterValue(cR, "TableLeader", Not (cR.dFields(cR.dLookup("TableLeader")).fData))
+                    cR = SetFieldValue(cR, "TableLeader", Not (cR.dFields(cR.dLookup("TableLeader")).fData))
             End Select
             If cY = 0 Then
                 cR = DeleteRec(cR)
@@ -212,7 +212,7 @@ Public Class EditTable
         ReopenDialog(DirectCast(sender, DataGridView).CurrentRow.Cells("NEXT_FORM").Value.ToString, cX.ToString, False)
     End Sub
     ''' <summary>
-    ''' The control Name must equal the field name, because SetClusterValue stores the value by that
+    ''' The control Name must equal the field name, because SetFieldValue stores the value by that
     ''' name.
     ''' </summary>
     Private Sub Setvalue(sender As Object, e As EventArgs)
@@ -237,7 +237,7 @@ Public Class EditTable
                 cVal = DirectCast(sender, CheckedListBox).SelectedIndex
 
         End Select
-        cRec = SetClusterValue(cRec, cName, cVal)
+        cRec = SetFieldValue(cRec, cName, cVal)
         SaveInfo()
     End Sub
 
@@ -471,7 +471,7 @@ Public Class EditTable
     End Sub
 #Region "Drag/Drop Code"
     Private Sub L1_DragDrop(sender As Object, e As DragEventArgs) Handles L1.DragDrop
-        Dim X As New XRecx
+        Dim X As New TableRecord
         With X
             .TableName = "tblassignment"
             .dLookup = New Dictionary(Of String, Integer)
@@ -496,11 +496,11 @@ Public Class EditTable
             End If
             ' Key 0 marks a new record, as in Load, so the found duplicate is not overwritten.
             .dFields(0).fData = 0
-            X = SetClusterValue(X, "WeTableID", cRec.dFields(0).fData)
+            X = SetFieldValue(X, "WeTableID", cRec.dFields(0).fData)
             ' The stored person comes from ddGroup(ddControlID), not from the dropped text.
-            X = SetClusterValue(X, "RecID", ddGroup(ddControlID).ValueLong)
-            X = SetClusterValue(X, "TableLeader", False)
-            X = SetClusterValue(X, "Secretary", False)
+            X = SetFieldValue(X, "RecID", ddGroup(ddControlID).ValueLong)
+            X = SetFieldValue(X, "TableLeader", False)
+            X = SetFieldValue(X, "Secretary", False)
             X = SaveRec(X)
             ' A non-zero key after SaveRec shows the row was stored. Only then is the list
             ' reloaded.

@@ -3,7 +3,7 @@ Public Class EditTableL
     Dim DefHeader As String = "New Record"
     Dim RecHeader As String = "Table Assignment ID# "
     Dim cRst As New DataSet
-    Dim cRec As XRecx
+    Dim cRec As TableRecord
 
     Private Sub EditTableL_Load(sender As Object, e As EventArgs) Handles Me.Load
         Icon = New Icon(Me.GetType(), "Lock3.ico")
@@ -121,12 +121,12 @@ Public Class EditTableL
                 ColName = CType(sender, ListBox).Name
                 SetVal = CType(sender, CheckedListBox).SelectedIndex
         End Select
-        cRec = SetClusterValue(cRec, ColName, SetVal)
+        cRec = SetFieldValue(cRec, ColName, SetVal)
         SaveInfo()
     End Sub
 
     Private Sub SetCombos()
-        Dim CurRec As New XRecx
+        Dim CurRec As New TableRecord
         ' Without the table form the member's own table gives the weekend.
         If IsLoaded("EditTable") Or cRec.dFields(0).fData <> 0 Then
             CurRec.TableName = "weekendtables"

@@ -6,7 +6,7 @@ Public Class EditTalk
     Private DefHeader As String = "New Record"
     Private RecHeader As String = "Talk ID# "
     Private cRst As New DataSet
-    Private cRec As XRecx
+    Private cRec As TableRecord
 
 
     Private Sub EditTalk_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
@@ -65,26 +65,26 @@ Public Class EditTalk
         With cRec
             ' Only Tab1 controls are bound, and only those whose Name equals a field key (Talk,
             ' Description, Active). Renaming a control silently unbinds it.
-            For Each clust As Control In Me.Tab1.Controls
-                If .dLookup.ContainsKey(clust.Name) Then
+            For Each cCtl As Control In Me.Tab1.Controls
+                If .dLookup.ContainsKey(cCtl.Name) Then
                     Try
                         ' * * * * If not Dbnull and not new
-                        If Not IsDBNull(.dFields(.dLookup(clust.Name)).fData) _
+                        If Not IsDBNull(.dFields(.dLookup(cCtl.Name)).fData) _
                            And .dFields(0).fData <> 0 Then
                             ' * * * Based on Data Object type, retrieve data and insert into control
-                            Select Case clust.GetType.Name
+                            Select Case cCtl.GetType.Name
                                 Case "ComboBox"
-                                    CType(clust, ComboBox).SelectedValue = CLng(.dFields(.dLookup(clust.Name)).fData)
+                                    CType(cCtl, ComboBox).SelectedValue = CLng(.dFields(.dLookup(cCtl.Name)).fData)
                                 Case "TextBox"
-                                    CType(clust, TextBox).Text = CStr(.dFields(.dLookup(clust.Name)).fData)
+                                    CType(cCtl, TextBox).Text = CStr(.dFields(.dLookup(cCtl.Name)).fData)
                                 Case "CheckBox"
-                                    CType(clust, CheckBox).Checked = CBool(.dFields(.dLookup(clust.Name)).fData)
+                                    CType(cCtl, CheckBox).Checked = CBool(.dFields(.dLookup(cCtl.Name)).fData)
                                 Case "RadioButton"
-                                    CType(clust, RadioButton).Checked = CBool(.dFields(.dLookup(clust.Name)).fData)
+                                    CType(cCtl, RadioButton).Checked = CBool(.dFields(.dLookup(cCtl.Name)).fData)
                                 Case "CheckedListBox"
-                                    CType(clust, CheckedListBox).SelectedIndex = CInt(.dFields(.dLookup(clust.Name)).fData)
+                                    CType(cCtl, CheckedListBox).SelectedIndex = CInt(.dFields(.dLookup(cCtl.Name)).fData)
                                 Case "DateTimePicker"
-                                    CType(clust, DateTimePicker).Value = CDate(.dFields(.dLookup(clust.Name)).fData)
+                                    CType(cCtl, DateTimePicker).Value = CDate(.dFields(.dLookup(cCtl.Name)).fData)
                             End Select
                         End If
 
@@ -94,8 +94,8 @@ Public Class EditTalk
                         Err.Clear()
                     End Try
                     ' * * * Make sure we are aware of modification on screen
-                    RemoveHandler clust.Validated, AddressOf Setvalue
-                    AddHandler clust.Validated, AddressOf Setvalue
+                    RemoveHandler cCtl.Validated, AddressOf Setvalue
+                    AddHandler cCtl.Validated, AddressOf Setvalue
                 End If
             Next
 
@@ -156,7 +156,7 @@ Public Class EditTalk
                 cValue = CType(sender, DateTimePicker).Value
         End Select
 
-        cRec = SetClusterValue(cRec, cName, cValue)
+        cRec = SetFieldValue(cRec, cName, cValue)
         SaveInfo()
 
     End Sub

@@ -5,7 +5,7 @@ Public Class EditTalkG
     Private DefHeader As String = "New Record"
     Private RecHeader As String = "Talk Assignment ID# "
     Private cRst As New DataSet
-    Private cRec As CustomMod.XRecx
+    Private cRec As CustomMod.TableRecord
 
     Private Sub EditTalkG_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Icon = New Icon(Me.GetType(), "Lock3.ico")
@@ -133,7 +133,7 @@ Public Class EditTalkG
             End Select
         End With
         ' A sender type not listed above reaches this call with an empty name.
-        cRec = CustomMod.SetClusterValue(cRec, vName, vValue)
+        cRec = CustomMod.SetFieldValue(cRec, vName, vValue)
         SaveInfo()
     End Sub
 

@@ -13,8 +13,8 @@ Public Class EditWeekend
     Private _CandLinkID As Long                         ' New Candidate ID that was just added and needs to be linked...
     Private _LinkMode As Integer                        ' Make sure we know when we are linking a new attribute and not simple editing
     Private cRst As DataSet = New DataSet               ' Dataset object used for list updates...
-    Private cRec As XRecx                               ' Used to track the attamped record searched for...
-    Private cPhoto As XRecx                             ' Used to track photo record
+    Private cRec As TableRecord                               ' Used to track the attamped record searched for...
+    Private cPhoto As TableRecord                             ' Used to track photo record
 
 #Region "Form Constants, Objects, and Properties..."
     Public ReadOnly Property LinkMode() As Integer ' Returns indication if we are in linking mode or not
@@ -203,14 +203,14 @@ Public Class EditWeekend
         Dim nId As Long                         ' This ID needs to be passed to the form to be opened as well...
         Dim nTag As Long                        ' Position to Link to (or 0 if we want to delete the position link)
         Dim obTsi As ToolStripMenuItem          ' Toolstrip item that executed the command (all we are passed)
-        Dim xRec As XRecx                       ' Record Object used to update the Team Record for this link...
+        Dim xRec As TableRecord                       ' Record Object used to update the Team Record for this link...
         Dim cGrid As DataGridView               ' Grid object used when trying to find the ID of the selected item from Grid
         obTsi = sender                          ' Setup easier class to track...
         cGrid = CType(CType(obTsi.GetCurrentParent, ContextMenuStrip).SourceControl, DataGridView)  ' Find the parentage of the context click 
         If cGrid.CurrentRow Is Nothing Then Exit Sub
         nId = CType(cGrid.CurrentRow.Cells("F_ID").Value, Long)  ' Find the F_ID of the line that was right clicked (needed for row removal or position change)
         nTag = CType(obTsi.Tag, Long)           ' Get the Tag associated with the click
-        xRec = New XRecx
+        xRec = New TableRecord
         xRec.dLookup = New Dictionary(Of String, Integer)
         If nTag >= 1000 Then
             xRec.TableName = "talklink"
@@ -223,9 +223,9 @@ Public Class EditWeekend
         xRec = FindRec(xRec)
         If nTag >= 1000 Then
             nTag = nTag - 1000
-            xRec = SetClusterValue(xRec, "TalkID", CType(nTag, Object))
+            xRec = SetFieldValue(xRec, "TalkID", CType(nTag, Object))
         Else
-            xRec = SetClusterValue(xRec, "PositionID", CType(nTag, Object))
+            xRec = SetFieldValue(xRec, "PositionID", CType(nTag, Object))
         End If
         If nTag = 0 Then
             xRec = DeleteRec(xRec)        ' If the tag is 0 then we need to remove this link
@@ -270,7 +270,7 @@ Public Class EditWeekend
                 cFieldName = CType(sender, DateTimePicker).Name
                 cFieldValue = CType(sender, DateTimePicker).Value
         End Select
-        cRec = SetClusterValue(cRec, cFieldName, cFieldValue)
+        cRec = SetFieldValue(cRec, cFieldName, cFieldValue)
         SaveInfo()
     End Sub
 
@@ -925,11 +925,11 @@ Public Class EditWeekend
     End Sub
 
     Private Sub L2_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles L2.DragDrop
-        Dim xRec As XRecx
+        Dim xRec As TableRecord
         ' Drop event to add a person to the referenced weekend....
         Dim nPersonID As Long = 0               ' Dropped Person ID (numeric only, used in the lookup query)
         Long.TryParse(CStr(e.Data.GetData(DataFormats.Text)), nPersonID)
-        xRec = New XRecx
+        xRec = New TableRecord
         xRec.TableName = "talklink"
         xRec.dLookup = New Dictionary(Of String, Integer)
         xRec = SetRec(xRec)
@@ -952,10 +952,10 @@ Public Class EditWeekend
             If Not SysEditMode.EditingMode Then GoTo AddAttachDone    ' Try to get edit permission...
         End If
         xRec.dFields(0).fData = 0              ' Reset Key to 0...
-        xRec = SetClusterValue(xRec, "WeekendID", cRec.dFields(cRec.dLookup.Item("WeekendID")).fData) ' Store the Weekend ID
-        xRec = SetClusterValue(xRec, "TalkID", 40)                       ' Store the default Talk ID
+        xRec = SetFieldValue(xRec, "WeekendID", cRec.dFields(cRec.dLookup.Item("WeekendID")).fData) ' Store the Weekend ID
+        xRec = SetFieldValue(xRec, "TalkID", 40)                       ' Store the default Talk ID
 
-        xRec = SetClusterValue(xRec, "PersonID", nPersonID)  ' Store the Person ID of the dropped person
+        xRec = SetFieldValue(xRec, "PersonID", nPersonID)  ' Store the Person ID of the dropped person
         xRec = SaveRec(xRec)
         If xRec.dFields(0).fData <> 0 Then
             RefreshPage1()      ' Link was added, refresh the page with new information
@@ -968,10 +968,10 @@ AddAttachDone:
 
     Private Sub L1_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles L1.DragDrop
         ' drop event to add a person to the current weekend positions
-        Dim xRec As XRecx       ' XRecx Object used to store the selected information when adding a link...
+        Dim xRec As TableRecord       ' TableRecord Object used to store the selected information when adding a link...
         Dim nPersonID As Long = 0               ' Dropped Person ID (numeric only, used in the lookup query)
         Long.TryParse(CStr(e.Data.GetData(DataFormats.Text)), nPersonID)
-        xRec = New XRecx
+        xRec = New TableRecord
         xRec.TableName = "weekendpositions"
         xRec.dLookup = New Dictionary(Of String, Integer)
         xRec = SetRec(xRec)
@@ -994,9 +994,9 @@ AddAttachDone:
             If Not SysEditMode.EditingMode Then GoTo AddAttachDone    ' Try to get edit permission...
         End If
         xRec.dFields(0).fData = 0      ' make sure the flag indicates that we are addding....
-        xRec = SetClusterValue(xRec, "WeekendID", cRec.dFields(cRec.dLookup.Item("WeekendID")).fData) ' Store the Weekend ID
-        xRec = SetClusterValue(xRec, "PersonID", nPersonID)    ' Store the dropped Person ID
-        xRec = SetClusterValue(xRec, "PositionID", 19)    ' Store default value for candidate
+        xRec = SetFieldValue(xRec, "WeekendID", cRec.dFields(cRec.dLookup.Item("WeekendID")).fData) ' Store the Weekend ID
+        xRec = SetFieldValue(xRec, "PersonID", nPersonID)    ' Store the dropped Person ID
+        xRec = SetFieldValue(xRec, "PositionID", 19)    ' Store default value for candidate
 
         xRec = SaveRec(xRec)
         If xRec.dFields(0).fData <> 0 Then

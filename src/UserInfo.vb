@@ -2,13 +2,13 @@ Public Class UserInfo
     Dim TableName As String = "people"
     Dim RecHeader As String = "User Information"
     Dim cRst As New DataSet
-    Dim cRec As XRecx
+    Dim cRec As TableRecord
     Private Sub UserInfo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The table name and the new lookup must be set before SetRec, which receives this record.
         cRec.TableName = TableName
         'set up the display lookup on the form
         cRec.dLookup = New Dictionary(Of String, Integer)
-        'get the cluster field table
+        'get the table's field list
         cRec = SetRec(cRec)
         Me.Text = RecHeader
         ' Field 0 is the key. Setting it to the signed-in user's ID before LoadRec makes the form
@@ -81,7 +81,7 @@ Public Class UserInfo
                 cName = CType(sender, DateTimePicker).Name
                 cvalue = CType(sender, DateTimePicker).Value
         End Select
-        cRec = SetClusterValue(cRec, cName, cvalue)
+        cRec = SetFieldValue(cRec, cName, cvalue)
         SaveInfo()
     End Sub
 
