@@ -285,7 +285,7 @@ Public Class AddGroupToGroup
     End Sub
     Public Sub SetEditingMode()
         ' Edit access needs permission 256 and the global edit mode. `And` evaluates both sides.
-        EditB.Enabled = AdX.IsAuthorized(256) And SysEditMode.EditAllowed
+        EditB.Enabled = CurrentUser.IsAuthorized(256) And SysEditMode.EditAllowed
     End Sub
 
 End Class

@@ -11,7 +11,7 @@ Public Class AddGroupToUser
 
     Private Sub AddGroupToUser_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' This permission is checked again in SetEditingMode whenever the buttons are reset.
-        If AdX.IsAuthorized(AccSecurity) = False Then Me.Close() : Exit Sub
+        If CurrentUser.IsAuthorized(AccSecurity) = False Then Me.Close() : Exit Sub
         Me.Icon = New Icon(Me.GetType, "Lock3.ico")
         cRec.TableName = TableName
         cRec.dLookup = New Dictionary(Of String, Integer)
@@ -359,7 +359,7 @@ Public Class AddGroupToUser
 
     Public Sub SetEditingMode()
         ' And evaluates both operands, so IsAuthorized runs even when editing is not allowed.
-        EditB.Enabled = (AdX.IsAuthorized(AccSecurity) And SysEditMode.EditAllowed)
+        EditB.Enabled = (CurrentUser.IsAuthorized(AccSecurity) And SysEditMode.EditAllowed)
     End Sub
 
 

@@ -37,7 +37,7 @@ Module CustomMod
     Public xlCon As OleDbConnection
     Public dbDs As DataSet
     Public dbDa As MySqlDataAdapter
-    Public AdX As ActiveDx
+    Public CurrentUser As UserLogin
     Public dRec As TableRecord
     Public SysEditMode As EditModeState
     Private ModRec As TableRecord
@@ -49,7 +49,7 @@ Module CustomMod
     Public Function SysInit() As Integer
         On Error GoTo L1
         SysInit = 0
-        AdX = New ActiveDx
+        CurrentUser = New UserLogin
         SysEditMode.EditAllowed = True
         SysEditMode.EditingMode = False
         MimeLookup = New Dictionary(Of String, Integer)
@@ -914,8 +914,8 @@ L15:
             cliTP.Host = My.Settings.SmtpHost
             cliTP.EnableSsl = My.Settings.SmtpSsl
 
-            mySend.From = New System.Net.Mail.MailAddress(AdX.EmailAdd, AdX.UserFull)
-            mySend.ReplyToList.Add(AdX.EmailAdd)
+            mySend.From = New System.Net.Mail.MailAddress(CurrentUser.EmailAdd, CurrentUser.UserFull)
+            mySend.ReplyToList.Add(CurrentUser.EmailAdd)
 
             If Not String.IsNullOrEmpty(cToList) Then mySend.To.Add(cToList)
             If Not String.IsNullOrEmpty(cToCC) Then mySend.CC.Add(cToCC)

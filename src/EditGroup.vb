@@ -12,7 +12,7 @@ Public Class EditGroup
     ''' </summary>
     Private Sub EditGroup_Load(sender As Object, e As EventArgs) Handles Me.Load
         'load initial record
-        If Not CustomMod.AdX.IsAuthorized(256) Then Me.Close() : Exit Sub
+        If Not CustomMod.CurrentUser.IsAuthorized(256) Then Me.Close() : Exit Sub
         Me.Icon = New Icon(Me.GetType(), "Lock3.ico")
         cRec.TableName = TableName
         cRec.dLookup = New Dictionary(Of String, Integer)
@@ -161,7 +161,7 @@ Public Class EditGroup
         ' Switches to edit mode first, so the delete only runs when editing is allowed and the
         ' user holds right 256.
         Call EditB_Click(sender, e)
-        If CustomMod.AdX.IsAuthorized(256) And CustomMod.SysEditMode.EditingMode Then
+        If CustomMod.CurrentUser.IsAuthorized(256) And CustomMod.SysEditMode.EditingMode Then
             Dim lRec As CustomMod.TableRecord = Nothing
             lRec.TableName = "grouplink"
             lRec.dLookup = New Dictionary(Of String, Integer)
@@ -432,9 +432,9 @@ Public Class EditGroup
     End Sub
     Sub SetEditingMode()
         ' All editing buttons need both right 256 and a system state that allows editing.
-        EditB.Enabled = CustomMod.AdX.IsAuthorized(256) And CustomMod.SysEditMode.EditAllowed
-        AddMemberB.Enabled = CustomMod.AdX.IsAuthorized(256) And CustomMod.SysEditMode.EditAllowed
-        JoinGroupB.Enabled = CustomMod.AdX.IsAuthorized(256) And CustomMod.SysEditMode.EditAllowed
+        EditB.Enabled = CustomMod.CurrentUser.IsAuthorized(256) And CustomMod.SysEditMode.EditAllowed
+        AddMemberB.Enabled = CustomMod.CurrentUser.IsAuthorized(256) And CustomMod.SysEditMode.EditAllowed
+        JoinGroupB.Enabled = CustomMod.CurrentUser.IsAuthorized(256) And CustomMod.SysEditMode.EditAllowed
     End Sub
 
     Private Sub AddMemberB_Click(sender As Object, e As EventArgs) Handles AddMemberB.Click

@@ -230,7 +230,7 @@ Public Class EditParish
         Next
     End Sub
     Private Sub EditB_Click(sender As Object, e As EventArgs) Handles EditB.Click
-        If SysEditMode.EditAllowed And AdX.IsAuthorized(AccModify) Then
+        If SysEditMode.EditAllowed And CurrentUser.IsAuthorized(AccModify) Then
             Me.CancelB.Focus()
             Me.EditB.Enabled = False
             Me.Icon = New Icon(Me.GetType, "Lock3.ico")
@@ -322,7 +322,7 @@ Public Class EditParish
     Public Sub SetEditingMode()
         ' Edit is offered only when the user has AccModify access and editing is allowed
         ' system-wide.
-        Me.EditB.Enabled = (AdX.IsAuthorized(AccModify) _
+        Me.EditB.Enabled = (CurrentUser.IsAuthorized(AccModify) _
             And SysEditMode.EditAllowed)
 
     End Sub

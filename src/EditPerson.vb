@@ -422,19 +422,19 @@ Public Class EditPerson
         cRst = Nothing
     End Sub
     Public Sub SetEditingMode()
-        EditB.Enabled = CustomMod.AdX.IsAuthorized(4) And CustomMod.SysEditMode.EditAllowed
-        AddGroupB.Enabled = CustomMod.AdX.IsAuthorized(256) And CustomMod.SysEditMode.EditAllowed
-        If Not CustomMod.AdX.IsAuthorized(256) Then
+        EditB.Enabled = CustomMod.CurrentUser.IsAuthorized(4) And CustomMod.SysEditMode.EditAllowed
+        AddGroupB.Enabled = CustomMod.CurrentUser.IsAuthorized(256) And CustomMod.SysEditMode.EditAllowed
+        If Not CustomMod.CurrentUser.IsAuthorized(256) Then
             ' Without right 256 the last tab is removed, so tab index 2 never occurs and SetPage2
             ' is not reached.
             TabControl1.TabPages.Remove(Tab3)
         End If
-        EmailB.Enabled = CustomMod.AdX.IsAuthorized(2) Or CustomMod.AdX.IsAuthorized(16) Or CustomMod.AdX.IsAuthorized(64)
+        EmailB.Enabled = CustomMod.CurrentUser.IsAuthorized(2) Or CustomMod.CurrentUser.IsAuthorized(16) Or CustomMod.CurrentUser.IsAuthorized(64)
     End Sub
     Private Sub nPwd_Validated(sender As Object, e As EventArgs) Handles nPwd.Validated
         ' The record key goes into EncryptPwd, so the stored value depends on the id. Pwd is set
         ' here by name because the control is not named after the field.
-        Dim pVal As String = CustomMod.AdX.EncryptPwd(nPwd.Text, cRec.dFields(0).fData)
+        Dim pVal As String = CustomMod.CurrentUser.EncryptPwd(nPwd.Text, cRec.dFields(0).fData)
         cRec = CustomMod.SetFieldValue(cRec, "Pwd", pVal)
         SaveInfo()
     End Sub

@@ -260,7 +260,7 @@ Public Class EditPosition
     ' ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     ''''     ENABLE CONTROLS AND ADJUST FOR EDITING
     Private Sub EditB_Click(sender As Object, e As EventArgs) Handles EditB.Click
-        If SysEditMode.EditAllowed And AdX.IsAuthorized(4) Then
+        If SysEditMode.EditAllowed And CurrentUser.IsAuthorized(4) Then
             '    unlock the fields for editing
             CancelB.Focus()
             EditB.Enabled = False
@@ -353,6 +353,6 @@ Public Class EditPosition
 
     Public Sub SetEditingMode()
         ' Editing needs both authorization 4 and the system edit mode.
-        EditB.Enabled = AdX.IsAuthorized(4) And SysEditMode.EditAllowed
+        EditB.Enabled = CurrentUser.IsAuthorized(4) And SysEditMode.EditAllowed
     End Sub
 End Class

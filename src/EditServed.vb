@@ -333,8 +333,8 @@ Public Class EditServed
 
         ' Edit needs authorization 4 or 32, delete needs 8 or 16, and both also need
         ' SysEditMode.EditAllowed.
-        Me.EditB.Enabled = (AdX.IsAuthorized(4) Or AdX.IsAuthorized(32)) And SysEditMode.EditAllowed
-        Me.DeleteB.Enabled = (AdX.IsAuthorized(8) Or AdX.IsAuthorized(16)) And SysEditMode.EditAllowed
+        Me.EditB.Enabled = (CurrentUser.IsAuthorized(4) Or CurrentUser.IsAuthorized(32)) And SysEditMode.EditAllowed
+        Me.DeleteB.Enabled = (CurrentUser.IsAuthorized(8) Or CurrentUser.IsAuthorized(16)) And SysEditMode.EditAllowed
 
     End Sub
 

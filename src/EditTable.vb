@@ -62,7 +62,7 @@ Public Class EditTable
     ''' </summary>
     Private Sub SetDDMode()
 
-        Dim vX As Boolean = (AdX.IsAuthorized(4) Or AdX.IsAuthorized(32) Or AdX.IsAuthorized(16))
+        Dim vX As Boolean = (CurrentUser.IsAuthorized(4) Or CurrentUser.IsAuthorized(32) Or CurrentUser.IsAuthorized(16))
         L1.AllowDrop = vX
         If vX Then
             SetContextMenus()
@@ -448,7 +448,7 @@ Public Class EditTable
     End Sub
 
     Public Sub SetEditingMode()
-        EditB.Enabled = (AdX.IsAuthorized(4) Or AdX.IsAuthorized(32)) And SysEditMode.EditAllowed
+        EditB.Enabled = (CurrentUser.IsAuthorized(4) Or CurrentUser.IsAuthorized(32)) And SysEditMode.EditAllowed
     End Sub
 
 

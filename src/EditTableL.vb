@@ -328,8 +328,8 @@ Public Class EditTableL
 
     Public Sub SetEditingMode()
         ' Edit needs right 4 or 32, delete needs 8 or 16, and both also need EditAllowed.
-        EditB.Enabled = (AdX.IsAuthorized(4) Or AdX.IsAuthorized(32)) And SysEditMode.EditAllowed
-        DeleteB.Enabled = (AdX.IsAuthorized(8) Or AdX.IsAuthorized(16)) And SysEditMode.EditAllowed
+        EditB.Enabled = (CurrentUser.IsAuthorized(4) Or CurrentUser.IsAuthorized(32)) And SysEditMode.EditAllowed
+        DeleteB.Enabled = (CurrentUser.IsAuthorized(8) Or CurrentUser.IsAuthorized(16)) And SysEditMode.EditAllowed
     End Sub
 
     Private Sub DeleteB_Click(sender As Object, e As EventArgs) Handles DeleteB.Click

@@ -677,7 +677,7 @@ Public Class EditWeekend
 
     Private Sub SetDDMode()
         ' Set the various drag / drop allowances, if we are not authorized to make changes - disable the ability to add people / change information...
-        Dim lUnlock As Boolean = AdX.IsAuthorized(AccModify) Or AdX.IsAuthorized(AccSetup) Or AdX.IsAuthorized(AccRector)
+        Dim lUnlock As Boolean = CurrentUser.IsAuthorized(AccModify) Or CurrentUser.IsAuthorized(AccSetup) Or CurrentUser.IsAuthorized(AccRector)
         PhotoOb.AllowDrop = lUnlock
         L1.AllowDrop = lUnlock
         L2.AllowDrop = lUnlock
@@ -831,11 +831,11 @@ Public Class EditWeekend
     Public Sub SetEditingMode()
         ' Procedure used to dynamically set the various permissions / allowances etc... based on the current 
         ' Security configuration in the system settings for the current user... (Read first, followed by edit setting...)
-        EditB.Enabled = (AdX.IsAuthorized(AccModify) Or AdX.IsAuthorized(AccSetup)) And SysEditMode.EditAllowed
-        AddTeamB.Enabled = (AdX.IsAuthorized(AccEnter) Or AdX.IsAuthorized(AccSetup)) And SysEditMode.EditAllowed
-        AddTalkB.Enabled = (AdX.IsAuthorized(AccEnter) Or AdX.IsAuthorized(AccSetup)) And SysEditMode.EditAllowed
-        AddCandidateB.Enabled = (AdX.IsAuthorized(AccEnter) Or AdX.IsAuthorized(AccSetup)) And SysEditMode.EditAllowed
-        ImportB.Enabled = AdX.IsAuthorized(AccEnter) And SysEditMode.EditAllowed
+        EditB.Enabled = (CurrentUser.IsAuthorized(AccModify) Or CurrentUser.IsAuthorized(AccSetup)) And SysEditMode.EditAllowed
+        AddTeamB.Enabled = (CurrentUser.IsAuthorized(AccEnter) Or CurrentUser.IsAuthorized(AccSetup)) And SysEditMode.EditAllowed
+        AddTalkB.Enabled = (CurrentUser.IsAuthorized(AccEnter) Or CurrentUser.IsAuthorized(AccSetup)) And SysEditMode.EditAllowed
+        AddCandidateB.Enabled = (CurrentUser.IsAuthorized(AccEnter) Or CurrentUser.IsAuthorized(AccSetup)) And SysEditMode.EditAllowed
+        ImportB.Enabled = CurrentUser.IsAuthorized(AccEnter) And SysEditMode.EditAllowed
     End Sub
 
     Public Function FindTableRec(ByVal cTable As String, ByVal cField As String, ByVal cValue As String) As Long

@@ -5,17 +5,17 @@ Public Class LoginF
         Me.InfoLab.Visible = False
         Me.UName.Text = ""
         Me.UPwd.Text = ""
-        AdX.NewLogin()
+        CurrentUser.NewLogin()
     End Sub
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
-        Select Case AdX.Authenticate(Me.UName.Text, Me.UPwd.Text)
+        Select Case CurrentUser.Authenticate(Me.UName.Text, Me.UPwd.Text)
             Case 0
                 Me.DialogResult = Windows.Forms.DialogResult.OK
             Case 1
                 Beep()
                 ' The third failure has locked the account: the login ends here.
-                If AdX.LoginTries >= 3 Then
+                If CurrentUser.LoginTries >= 3 Then
                     MsgBox("Too many failed login attempts." & vbCrLf & "The account is locked for 30 minutes.", MsgBoxStyle.Critical, "Login failed")
                     Me.DialogResult = Windows.Forms.DialogResult.Abort
                     Exit Sub

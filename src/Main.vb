@@ -60,14 +60,14 @@ Public Class Main
             Exit Sub
         End If
         ' Application.Exit is used here rather than Me.Close.
-        If AdX.Authenticated = False Then
+        If CurrentUser.Authenticated = False Then
             Beep()
             MsgBox("Unauthorized use of this system is not allowed." & vbCrLf &
                "Shutting down the program.", MsgBoxStyle.Exclamation, "User Unknown")
             Application.Exit()
             Exit Sub
         End If
-        If AdX.MustChangePwd = True Then
+        If CurrentUser.MustChangePwd = True Then
             Beep()
             MsgBox("You must change your password to continue.", MsgBoxStyle.Information, "Password expired!")
             cLgn = PwdChange.ShowDialog
@@ -79,7 +79,7 @@ Public Class Main
         End If
         ' This must run before SetTree and SizeTree, so that the added folder gets expanded, gets
         ' icon 13 and is counted in the tree height.
-        If AdX.IsAuthorized(256) Then
+        If CurrentUser.IsAuthorized(256) Then
             AddGroupList()
         End If
         SetPage0()
@@ -104,7 +104,7 @@ Public Class Main
                      "CALL qryNetMnWkndU", "Upcoming weekends", _
                      "", True, False, False, True)
         HelpLab.Text = ""
-        UserInfoLab.Text = AdX.UserName
+        UserInfoLab.Text = CurrentUser.UserName
         SetEditingMode()
         For Each ctrl As Control In TopPanel.Controls
             ' The exact type-name match skips Button subclasses and any buttons nested inside
@@ -465,7 +465,7 @@ Public Class Main
         ReopenDialog("UserInfo", "", True)
         ' The name is re-read after the dialog closes so that the label shows any change made
         ' there.
-        UserInfoLab.Text = AdX.UserName
+        UserInfoLab.Text = CurrentUser.UserName
     End Sub
 
     Private Sub WeekendLockB_Click(sender As Object, e As EventArgs) Handles WeekendLockB.Click

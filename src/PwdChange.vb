@@ -7,9 +7,9 @@ Public Class PwdChange
     Dim cTries As Short
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
-        ' The result code is computed from the values the Validated handlers stored in AdX, not
+        ' The result code is computed from the values the Validated handlers stored in CurrentUser, not
         ' read from the boxes here.
-        Select Case AdX.PasswordChange()
+        Select Case CurrentUser.PasswordChange()
             Case 0
                 MsgBox("Your password has been changed.", MsgBoxStyle.Information, "Password Change Success!")
                 Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -66,8 +66,8 @@ Public Class PwdChange
 
     Private Sub Cancel_Button_Click(sender As Object, e As EventArgs) Handles Cancel_Button.Click
         DialogResult = DialogResult.Cancel
-        ' Cancel also clears the login held in AdX.
-        AdX.ClearLogin()
+        ' Cancel also clears the login held in CurrentUser.
+        CurrentUser.ClearLogin()
         Me.Close()
     End Sub
 
@@ -78,17 +78,17 @@ Public Class PwdChange
         Me.NPwd.Text = ""
         Me.VPwd.Text = ""
         Me.Cpwd.Focus()
-        ' Reset so values left in AdX from an earlier showing are not checked.
-        AdX.Password = ""
-        AdX.NewPassword = ""
-        AdX.VerifyPassword = ""
+        ' Reset so values left in CurrentUser from an earlier showing are not checked.
+        CurrentUser.Password = ""
+        CurrentUser.NewPassword = ""
+        CurrentUser.VerifyPassword = ""
         cTries = 0
         Me.Text = "Change current password."
         ' Without edit mode the dialog closes with Abort before any entry is taken.
         If Not SysEditMode.EditingMode AndAlso Not SysEditMode.EditingMode Then
             Beep()
             MsgBox("Unable to change password at this time." & vbCrLf & "The database is currently locked by another user." & vbCrLf & "Read only mode active!", MsgBoxStyle.Information, "Unable to change password.")
-            AdX.ClearLogin()
+            CurrentUser.ClearLogin()
             DialogResult = Windows.Forms.DialogResult.Abort
             Me.Close()
         End If
@@ -96,25 +96,25 @@ Public Class PwdChange
 
     Private Sub Cpwd_Validated(sender As Object, e As EventArgs) Handles Cpwd.Validated
         If Me.Cpwd.TextLength > 0 Then
-            AdX.Password = Me.Cpwd.Text
+            CurrentUser.Password = Me.Cpwd.Text
         Else
-            AdX.Password = ""
+            CurrentUser.Password = ""
         End If
     End Sub
 
     Private Sub NPwd_Validated(sender As Object, e As EventArgs) Handles NPwd.Validated
         If Me.NPwd.TextLength > 0 Then
-            AdX.NewPassword = Me.NPwd.Text
+            CurrentUser.NewPassword = Me.NPwd.Text
         Else
-            AdX.NewPassword = ""
+            CurrentUser.NewPassword = ""
         End If
     End Sub
 
     Private Sub VPwd_Validated(sender As Object, e As EventArgs) Handles VPwd.Validated
         If Me.VPwd.TextLength > 0 Then
-            AdX.VerifyPassword = Me.VPwd.Text
+            CurrentUser.VerifyPassword = Me.VPwd.Text
         Else
-            AdX.VerifyPassword = ""
+            CurrentUser.VerifyPassword = ""
         End If
     End Sub
 

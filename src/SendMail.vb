@@ -34,7 +34,7 @@ Must specify: To, Subject, Message",
             Return
         End If
 
-        If String.IsNullOrEmpty(AdX.EmailAdd) Then
+        If String.IsNullOrEmpty(CurrentUser.EmailAdd) Then
             Beep()
             MsgBox($"You do not have an email address specified in the system.
 You must have an email address saved to send email.",
@@ -47,7 +47,7 @@ You must have an email address saved to send email.",
         ' before the next line replaces the caption.
         ToAdd.Text = Me.Text
         Me.Text = "Send new email"
-        FromAdd.Text = AdX.UserFull & " <" & AdX.EmailAdd & ">"
+        FromAdd.Text = CurrentUser.UserFull & " <" & CurrentUser.EmailAdd & ">"
         ' Shown for information only; this text is not passed to SendEmail.
         FromAdd.Enabled = False
         CCAdd.Text = ""

@@ -13,7 +13,7 @@ Public Class UserInfo
         Me.Text = RecHeader
         ' Field 0 is the key. Setting it to the signed-in user's ID before LoadRec makes the form
         ' load that user's own row.
-        cRec.dFields(0).fData = AdX.UserID  'self
+        cRec.dFields(0).fData = CurrentUser.UserID  'self
         'retrieve record
         cRec = LoadRec(cRec)
         ShowRecord()
@@ -155,12 +155,12 @@ Public Class UserInfo
     End Sub
 
     ''' <summary>
-    ''' Only the user name and e-mail go to AdX. The phone number is not copied.
+    ''' Only the user name and e-mail go to CurrentUser. The phone number is not copied.
     ''' </summary>
     Private Sub UpdateClogin()
         'update changes to clogin
-        AdX.UserName = UserName.Text
-        AdX.EmailAdd = Email.Text
+        CurrentUser.UserName = UserName.Text
+        CurrentUser.EmailAdd = Email.Text
     End Sub
 
     Private Sub ChangePwd_Click(sender As Object, e As EventArgs) Handles ChangePwd.Click

@@ -11,7 +11,7 @@ Public Class MailTests
         OnUi(Sub() ReopenDialog("SendMail", "to@fenvorix.test", True), Answer("OK"))
         Assert.Contains("do not have an email address", Messages.Last())
 
-        AdX.EmailAdd = Tag("me") & "@fenvorix.test"
+        CurrentUser.EmailAdd = Tag("me") & "@fenvorix.test"
         Dim cSubj As String = Tag("Subject ")
         Dim cTo As String = Tag("to") & "@fenvorix.test"
         Dim cCC As String = Tag("cc") & "@fenvorix.test"
@@ -32,7 +32,7 @@ Public Class MailTests
         Dim cMail As String = IO.Directory.GetFiles(MailDir).Select(Function(p) IO.File.ReadAllText(p)).Single(Function(m) m.Contains(cSubj))
         Assert.Contains("To: " & cTo, cMail)
         Assert.Contains("X-RcptTo: " & cTo & ", " & cCC, cMail)
-        Assert.Contains("X-MailFrom: " & AdX.EmailAdd, cMail)
+        Assert.Contains("X-MailFrom: " & CurrentUser.EmailAdd, cMail)
         Assert.Contains("Hello from the test", cMail)
     End Sub
 End Class

@@ -9,8 +9,8 @@ Public Class RecordFormTests
         Dim cName As String = Tag("u")
         Dim cID As Long = NewUser(cName, "secret1", AccEnter Or AccModify Or AccSecurity)
         Exec("UPDATE people SET Email = 'me@example.org' WHERE RecID = @p0", cID)
-        AdX.NewLogin()
-        Assert.Equal(0S, AdX.Authenticate(cName, "secret1"))
+        CurrentUser.NewLogin()
+        Assert.Equal(0S, CurrentUser.Authenticate(cName, "secret1"))
     End Sub
 
     ''' <summary>Raises a control's event (Validated, DoubleClick, CellClick...) as a user's act would.</summary>
@@ -51,8 +51,8 @@ Public Class RecordFormTests
              OnForm(Of EditPerson)(Sub(f) f.CancelB.PerformClick()))
         Assert.Contains("successfully saved", Messages.Last())
         Assert.Equal(1L, Exec("SELECT COUNT(*) FROM people WHERE LName = @p0 AND Status = 1", cName))
-        AdX.NewLogin()
-        Assert.Equal(0S, AdX.Authenticate(cName, "nellpw1"))
+        CurrentUser.NewLogin()
+        Assert.Equal(0S, CurrentUser.Authenticate(cName, "nellpw1"))
     End Sub
 
     <Fact>

@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Security groups and their links, the rights they grant at login, the login rules of ActiveDx, and the
+''' Security groups and their links, the rights they grant at login, the login rules of UserLogin, and the
 ''' user's own profile and password.
 ''' </summary>
 Public Class SecurityTests
@@ -228,10 +228,10 @@ Public Class SecurityTests
         Dim cOwn As Long = CLng(Cell("SELECT GroupJoinID FROM grouplink WHERE UserID = @p0", cID))
         Dim cMid As Long = NewGroup(0), cEdit As Long = NewGroup(AccModify), cOff As Long = NewGroup(AccSecurity, False)
         Exec("INSERT INTO grouplink (GroupID, GroupJoinID) VALUES (@p0, @p1), (@p1, @p2), (@p0, @p3)", cOwn, cMid, cEdit, cOff)
-        AdX.NewLogin()
-        Assert.Equal(0S, AdX.Authenticate(cName, "secret1"))
-        Assert.True(AdX.IsAuthorized(AccModify))
-        Assert.False(AdX.IsAuthorized(AccSecurity))
+        CurrentUser.NewLogin()
+        Assert.Equal(0S, CurrentUser.Authenticate(cName, "secret1"))
+        Assert.True(CurrentUser.IsAuthorized(AccModify))
+        Assert.False(CurrentUser.IsAuthorized(AccSecurity))
     End Sub
 
     <Fact>
@@ -256,19 +256,19 @@ Public Class SecurityTests
         Dim cName As String = Tag("u")
         Dim cID As Long = NewUser(cName, "secret1", AccView)
         Exec("UPDATE people SET Locked = 1, LockDate = @p0 WHERE RecID = @p1", Date.Now.AddMinutes(-29), cID)
-        AdX.NewLogin()
-        Assert.Equal(2S, AdX.Authenticate(cName, "secret1"))
+        CurrentUser.NewLogin()
+        Assert.Equal(2S, CurrentUser.Authenticate(cName, "secret1"))
         Exec("UPDATE people SET LockDate = @p0 WHERE RecID = @p1", Date.Now.AddMinutes(-31), cID)
-        Assert.Equal(0S, AdX.Authenticate(cName, "secret1"))
+        Assert.Equal(0S, CurrentUser.Authenticate(cName, "secret1"))
         Assert.False(CBool(Cell("SELECT Locked FROM people WHERE RecID = @p0", cID)))
         ' Locked ticked in EditPerson leaves no LockDate: the login counts the lock from today.
         Exec("UPDATE people SET Locked = 1, LockDate = NULL WHERE RecID = @p0", cID)
-        AdX.NewLogin()
-        Assert.Contains(AdX.Authenticate(cName, "secret1"), {0S, 2S})
+        CurrentUser.NewLogin()
+        Assert.Contains(CurrentUser.Authenticate(cName, "secret1"), {0S, 2S})
         Exec("UPDATE people SET LoginEnabled = 0 WHERE RecID = @p0", cID)
-        AdX.NewLogin()
-        Assert.Equal(1S, AdX.Authenticate(cName, "secret1"))
-        Assert.False(AdX.Authenticated)
+        CurrentUser.NewLogin()
+        Assert.Equal(1S, CurrentUser.Authenticate(cName, "secret1"))
+        Assert.False(CurrentUser.Authenticated)
     End Sub
 
     <Fact>
@@ -290,15 +290,15 @@ Public Class SecurityTests
              Answer("OK"), OnForm(Of UserInfo)(Sub(f) f.Close()))
         Assert.Equal(cOld & " a@b.org 555-0101", cShown)
         Assert.Equal(cNew & " c@d.org 555-0102", CStr(Cell("SELECT CONCAT_WS(' ', UserName, Email, HPhone) FROM people WHERE RecID = @p0", cID)))
-        Assert.Equal(cNew, AdX.UserName)
+        Assert.Equal(cNew, CurrentUser.UserName)
     End Sub
 
     <Fact>
     Public Sub PwdChangeFromUserInfoAnswersEachMistakeAndSavesAGoodChange()
         Dim cName As String = Tag("u")
         NewUser(cName, "secret1", AccView)
-        AdX.NewLogin()
-        AdX.Authenticate(cName, "secret1")
+        CurrentUser.NewLogin()
+        CurrentUser.Authenticate(cName, "secret1")
         Dim cInfo As New List(Of String)
         Dim cLeft As String = ""
         OnUi(Sub() ReopenDialog("UserInfo", "", True),
@@ -324,9 +324,9 @@ Public Class SecurityTests
                      "New password must be different than current password.|" &
                      "Incorrect current password. Try again.", String.Join("|", cInfo))
         Assert.Equal("Your password has been changed.", Messages.Last())
-        AdX.NewLogin()
-        Assert.Equal(1S, AdX.Authenticate(cName, "secret1"))
-        Assert.Equal(0S, AdX.Authenticate(cName, "secret2"))
+        CurrentUser.NewLogin()
+        Assert.Equal(1S, CurrentUser.Authenticate(cName, "secret1"))
+        Assert.Equal(0S, CurrentUser.Authenticate(cName, "secret2"))
     End Sub
 
     <Fact>
@@ -347,7 +347,7 @@ Public Class SecurityTests
              Answer("OK"), OnForm(Of Main)(Sub(f) f.Refresh(), Function(f) f.L1.DataSource IsNot Nothing))
         Assert.Equal("Your password has been changed.", Messages.Last())
         Assert.False(CBool(Cell("SELECT PwdChangeLogin FROM people WHERE RecID = @p0", cID)))
-        AdX.NewLogin()
-        Assert.Equal(0S, AdX.Authenticate(cName, "secret2"))
+        CurrentUser.NewLogin()
+        Assert.Equal(0S, CurrentUser.Authenticate(cName, "secret2"))
     End Sub
 End Class

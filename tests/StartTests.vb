@@ -16,10 +16,10 @@ Public Class StartTests
         Dim cRes As DialogResult
         OnUi(Sub() cRes = Forms.LoginF.ShowDialog(), TypeLogin(cName, "secret1"))
         Assert.Equal(DialogResult.OK, cRes)
-        Assert.True(AdX.Authenticated)
-        Assert.Equal(cID, AdX.UserID)
-        Assert.True(AdX.IsAuthorized(AccSecurity))
-        Assert.False(AdX.IsAuthorized(AccDelete))
+        Assert.True(CurrentUser.Authenticated)
+        Assert.Equal(cID, CurrentUser.UserID)
+        Assert.True(CurrentUser.IsAuthorized(AccSecurity))
+        Assert.False(CurrentUser.IsAuthorized(AccDelete))
     End Sub
 
     <Fact>
@@ -34,7 +34,7 @@ Public Class StartTests
                                    f.Cancel_Button.PerformClick()
                                End Sub))
         Assert.Contains("Incorrect user name or password", cInfo)
-        Assert.False(AdX.Authenticated)
+        Assert.False(CurrentUser.Authenticated)
     End Sub
 
     <Fact>
@@ -56,7 +56,7 @@ Public Class StartTests
                                    f.Cancel_Button.PerformClick()
                                End Sub))
         Assert.Contains("locked", cInfo)
-        Assert.False(AdX.Authenticated)
+        Assert.False(CurrentUser.Authenticated)
     End Sub
 
     <Fact>

@@ -1,7 +1,7 @@
 Imports MySqlConnector
 Imports System.Text
 
-Public Class ActiveDx
+Public Class UserLogin
     Private Structure LoginInfo
         Public UserID As Long
         Public UserName As String
