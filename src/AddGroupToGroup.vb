@@ -284,8 +284,8 @@ Public Class AddGroupToGroup
         cRst = Nothing
     End Sub
     Public Sub SetEditingMode()
-        ' Edit access needs permission 256 and the global edit mode. `And` evaluates both sides.
-        EditB.Enabled = CurrentUser.IsAuthorized(256) And SysEditMode.EditAllowed
+        ' Edit access needs AccSecurity and the global edit mode. `And` evaluates both sides.
+        EditB.Enabled = CurrentUser.IsAuthorized(AccSecurity) And SysEditMode.EditAllowed
     End Sub
 
 End Class

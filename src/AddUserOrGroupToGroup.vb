@@ -10,7 +10,7 @@ Public Class AddUserOrGroupToGroup
     Private Sub AddUserOrGroupToGroup_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' This returns before any record setup when the user lacks the right, so nothing is
         ' loaded.
-        If CurrentUser.IsAuthorized(256) = False Then
+        If CurrentUser.IsAuthorized(AccSecurity) = False Then
             Me.Close()
             Exit Sub
         End If
@@ -321,6 +321,6 @@ Public Class AddUserOrGroupToGroup
     End Sub
     Public Sub SetEditingMode()
         ' Edit needs both the admin right and the system edit mode.
-        EditB.Enabled = CurrentUser.IsAuthorized(256) And SysEditMode.EditAllowed
+        EditB.Enabled = CurrentUser.IsAuthorized(AccSecurity) And SysEditMode.EditAllowed
     End Sub
 End Class

@@ -12,7 +12,7 @@ Public Class EditGroup
     ''' </summary>
     Private Sub EditGroup_Load(sender As Object, e As EventArgs) Handles Me.Load
         'load initial record
-        If Not CustomMod.CurrentUser.IsAuthorized(256) Then Me.Close() : Exit Sub
+        If Not CustomMod.CurrentUser.IsAuthorized(AccSecurity) Then Me.Close() : Exit Sub
         Me.Icon = New Icon(Me.GetType(), "Lock3.ico")
         cRec.TableName = TableName
         cRec.dLookup = New Dictionary(Of String, Integer)
@@ -159,9 +159,9 @@ Public Class EditGroup
     End Sub
     Private Sub DeleteLink(sender As Object, e As EventArgs, LinkID As Long)
         ' Switches to edit mode first, so the delete only runs when editing is allowed and the
-        ' user holds right 256.
+        ' user holds AccSecurity.
         Call EditB_Click(sender, e)
-        If CustomMod.CurrentUser.IsAuthorized(256) And CustomMod.SysEditMode.EditingMode Then
+        If CustomMod.CurrentUser.IsAuthorized(AccSecurity) And CustomMod.SysEditMode.EditingMode Then
             Dim lRec As CustomMod.TableRecord = Nothing
             lRec.TableName = "grouplink"
             lRec.dLookup = New Dictionary(Of String, Integer)
@@ -431,10 +431,10 @@ Public Class EditGroup
         cRst = Nothing
     End Sub
     Sub SetEditingMode()
-        ' All editing buttons need both right 256 and a system state that allows editing.
-        EditB.Enabled = CustomMod.CurrentUser.IsAuthorized(256) And CustomMod.SysEditMode.EditAllowed
-        AddMemberB.Enabled = CustomMod.CurrentUser.IsAuthorized(256) And CustomMod.SysEditMode.EditAllowed
-        JoinGroupB.Enabled = CustomMod.CurrentUser.IsAuthorized(256) And CustomMod.SysEditMode.EditAllowed
+        ' All editing buttons need both AccSecurity and a system state that allows editing.
+        EditB.Enabled = CustomMod.CurrentUser.IsAuthorized(AccSecurity) And CustomMod.SysEditMode.EditAllowed
+        AddMemberB.Enabled = CustomMod.CurrentUser.IsAuthorized(AccSecurity) And CustomMod.SysEditMode.EditAllowed
+        JoinGroupB.Enabled = CustomMod.CurrentUser.IsAuthorized(AccSecurity) And CustomMod.SysEditMode.EditAllowed
     End Sub
 
     Private Sub AddMemberB_Click(sender As Object, e As EventArgs) Handles AddMemberB.Click

@@ -246,10 +246,9 @@ Public Class EditParish
             Select Case MsgBox("Current record properties have been modified." & vbCrLf &
                "Do you want to save the changes?", _
                MsgBoxStyle.Exclamation + MsgBoxStyle.YesNoCancel, "Changes Not Saved!!")
-                ' MsgBox results: 2 is Cancel, 6 is Yes, 7 is No; No closes and drops the changes.
-                Case 2
+                Case MsgBoxResult.Cancel
                     Exit Sub
-                Case 6
+                Case MsgBoxResult.Yes
                     ' Save's own check refuses a record without its required entry.
                     If Me.ParishName.Text = "" Then ApplyB_Click(sender, e) : Exit Sub
                     cRec = SaveRec(cRec)
@@ -261,7 +260,8 @@ Public Class EditParish
                     End If
                     MsgBox("Changes to record successfully saved.", MsgBoxStyle.Information, _
                     "Changes stored.")
-                Case 7
+                ' No closes and drops the changes.
+                Case MsgBoxResult.No
                 Case Else
                     Exit Sub
             End Select

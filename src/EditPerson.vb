@@ -422,14 +422,14 @@ Public Class EditPerson
         cRst = Nothing
     End Sub
     Public Sub SetEditingMode()
-        EditB.Enabled = CustomMod.CurrentUser.IsAuthorized(4) And CustomMod.SysEditMode.EditAllowed
-        AddGroupB.Enabled = CustomMod.CurrentUser.IsAuthorized(256) And CustomMod.SysEditMode.EditAllowed
-        If Not CustomMod.CurrentUser.IsAuthorized(256) Then
-            ' Without right 256 the last tab is removed, so tab index 2 never occurs and SetPage2
+        EditB.Enabled = CustomMod.CurrentUser.IsAuthorized(AccModify) And CustomMod.SysEditMode.EditAllowed
+        AddGroupB.Enabled = CustomMod.CurrentUser.IsAuthorized(AccSecurity) And CustomMod.SysEditMode.EditAllowed
+        If Not CustomMod.CurrentUser.IsAuthorized(AccSecurity) Then
+            ' Without AccSecurity the last tab is removed, so tab index 2 never occurs and SetPage2
             ' is not reached.
             TabControl1.TabPages.Remove(Tab3)
         End If
-        EmailB.Enabled = CustomMod.CurrentUser.IsAuthorized(2) Or CustomMod.CurrentUser.IsAuthorized(16) Or CustomMod.CurrentUser.IsAuthorized(64)
+        EmailB.Enabled = CustomMod.CurrentUser.IsAuthorized(AccEnter) Or CustomMod.CurrentUser.IsAuthorized(AccRector) Or CustomMod.CurrentUser.IsAuthorized(AccSecratariate)
     End Sub
     Private Sub nPwd_Validated(sender As Object, e As EventArgs) Handles nPwd.Validated
         ' The record key goes into EncryptPwd, so the stored value depends on the id. Pwd is set

@@ -260,7 +260,7 @@ Public Class EditPosition
     ' ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     ''''     ENABLE CONTROLS AND ADJUST FOR EDITING
     Private Sub EditB_Click(sender As Object, e As EventArgs) Handles EditB.Click
-        If SysEditMode.EditAllowed And CurrentUser.IsAuthorized(4) Then
+        If SysEditMode.EditAllowed And CurrentUser.IsAuthorized(AccModify) Then
             '    unlock the fields for editing
             CancelB.Focus()
             EditB.Enabled = False
@@ -352,7 +352,7 @@ Public Class EditPosition
     End Sub
 
     Public Sub SetEditingMode()
-        ' Editing needs both authorization 4 and the system edit mode.
-        EditB.Enabled = CurrentUser.IsAuthorized(4) And SysEditMode.EditAllowed
+        ' Editing needs both AccModify and the system edit mode.
+        EditB.Enabled = CurrentUser.IsAuthorized(AccModify) And SysEditMode.EditAllowed
     End Sub
 End Class

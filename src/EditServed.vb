@@ -331,10 +331,10 @@ Public Class EditServed
 
     Sub SetEditingMode()
 
-        ' Edit needs authorization 4 or 32, delete needs 8 or 16, and both also need
+        ' Edit needs AccModify or AccSetup, delete needs AccDelete or AccRector, and both also need
         ' SysEditMode.EditAllowed.
-        Me.EditB.Enabled = (CurrentUser.IsAuthorized(4) Or CurrentUser.IsAuthorized(32)) And SysEditMode.EditAllowed
-        Me.DeleteB.Enabled = (CurrentUser.IsAuthorized(8) Or CurrentUser.IsAuthorized(16)) And SysEditMode.EditAllowed
+        Me.EditB.Enabled = (CurrentUser.IsAuthorized(AccModify) Or CurrentUser.IsAuthorized(AccSetup)) And SysEditMode.EditAllowed
+        Me.DeleteB.Enabled = (CurrentUser.IsAuthorized(AccDelete) Or CurrentUser.IsAuthorized(AccRector)) And SysEditMode.EditAllowed
 
     End Sub
 

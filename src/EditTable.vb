@@ -57,12 +57,12 @@ Public Class EditTable
         End If
     End Sub
     ''' <summary>
-    ''' Drops and the context menu are enabled for authorization codes 4, 32 or 16. The Edit button
-    ''' checks only 4 or 32.
+    ''' Drops and the context menu are enabled for AccModify, AccSetup or AccRector. The Edit button
+    ''' checks only AccModify or AccSetup.
     ''' </summary>
     Private Sub SetDDMode()
 
-        Dim vX As Boolean = (CurrentUser.IsAuthorized(4) Or CurrentUser.IsAuthorized(32) Or CurrentUser.IsAuthorized(16))
+        Dim vX As Boolean = (CurrentUser.IsAuthorized(AccModify) Or CurrentUser.IsAuthorized(AccSetup) Or CurrentUser.IsAuthorized(AccRector))
         L1.AllowDrop = vX
         If vX Then
             SetContextMenus()
@@ -448,7 +448,7 @@ Public Class EditTable
     End Sub
 
     Public Sub SetEditingMode()
-        EditB.Enabled = (CurrentUser.IsAuthorized(4) Or CurrentUser.IsAuthorized(32)) And SysEditMode.EditAllowed
+        EditB.Enabled = (CurrentUser.IsAuthorized(AccModify) Or CurrentUser.IsAuthorized(AccSetup)) And SysEditMode.EditAllowed
     End Sub
 
 

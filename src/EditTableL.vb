@@ -327,9 +327,9 @@ Public Class EditTableL
     End Sub
 
     Public Sub SetEditingMode()
-        ' Edit needs right 4 or 32, delete needs 8 or 16, and both also need EditAllowed.
-        EditB.Enabled = (CurrentUser.IsAuthorized(4) Or CurrentUser.IsAuthorized(32)) And SysEditMode.EditAllowed
-        DeleteB.Enabled = (CurrentUser.IsAuthorized(8) Or CurrentUser.IsAuthorized(16)) And SysEditMode.EditAllowed
+        ' Edit needs AccModify or AccSetup, delete needs AccDelete or AccRector, and both also need EditAllowed.
+        EditB.Enabled = (CurrentUser.IsAuthorized(AccModify) Or CurrentUser.IsAuthorized(AccSetup)) And SysEditMode.EditAllowed
+        DeleteB.Enabled = (CurrentUser.IsAuthorized(AccDelete) Or CurrentUser.IsAuthorized(AccRector)) And SysEditMode.EditAllowed
     End Sub
 
     Private Sub DeleteB_Click(sender As Object, e As EventArgs) Handles DeleteB.Click

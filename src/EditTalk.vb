@@ -347,7 +347,7 @@ Public Class EditTalk
 
     Public Sub SetEditingMode()
         ' Function used to set Edit button status
-        EditB.Enabled = CurrentUser.IsAuthorized(4L) And SysEditMode.EditAllowed
+        EditB.Enabled = CurrentUser.IsAuthorized(AccModify) And SysEditMode.EditAllowed
 
     End Sub
 End Class

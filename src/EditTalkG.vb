@@ -310,10 +310,10 @@ Public Class EditTalkG
     End Sub
 
     Public Sub SetEditingMode()
-        ' Edit needs right 4 or 32, and delete needs right 8 or 16. Both also require the global
+        ' Edit needs AccModify or AccSetup, and delete needs AccDelete or AccRector. Both also require the global
         ' EditAllowed switch.
-        EditB.Enabled = (CustomMod.CurrentUser.IsAuthorized(4) Or CustomMod.CurrentUser.IsAuthorized(32)) And CustomMod.SysEditMode.EditAllowed
-        DeleteB.Enabled = (CustomMod.CurrentUser.IsAuthorized(8) Or CustomMod.CurrentUser.IsAuthorized(16)) And CustomMod.SysEditMode.EditAllowed
+        EditB.Enabled = (CustomMod.CurrentUser.IsAuthorized(AccModify) Or CustomMod.CurrentUser.IsAuthorized(AccSetup)) And CustomMod.SysEditMode.EditAllowed
+        DeleteB.Enabled = (CustomMod.CurrentUser.IsAuthorized(AccDelete) Or CustomMod.CurrentUser.IsAuthorized(AccRector)) And CustomMod.SysEditMode.EditAllowed
     End Sub
 
     Private Sub DeleteB_Click(sender As Object, e As EventArgs) Handles DeleteB.Click

@@ -3,7 +3,7 @@ Imports System.ComponentModel
 
 Public Class Main
     Private TableName As String = "parishlist"
-    Private DefHeader As String = "Diocese of Telvivik - Fenvorix Historical Database - (Rev: " & 1.07.ToString & ")"
+    Private DefHeader As String = "Diocese of Telvivik - Fenvorix Historical Database - (Rev: " & MyRev.ToString & ")"
     Private L1ddHandle As Long
     Private cRst As New DataSet
     Private cIndexV As Integer
@@ -79,7 +79,7 @@ Public Class Main
         End If
         ' This must run before SetTree and SizeTree, so that the added folder gets expanded, gets
         ' icon 13 and is counted in the tree height.
-        If CurrentUser.IsAuthorized(256) Then
+        If CurrentUser.IsAuthorized(AccSecurity) Then
             AddGroupList()
         End If
         SetPage0()
@@ -114,7 +114,7 @@ Public Class Main
             End If
         Next
         ' Double.ToString follows the current culture, so some locales show "1,07".
-        RevLab.Text = "Rev. " & 1.07.ToString
+        RevLab.Text = "Rev. " & MyRev.ToString
     End Sub
 
     Private Sub AddGroupList()
