@@ -93,7 +93,7 @@ Public Class AddGroupToGroup
         Dim cFormName As String
         Dim cRecNo As Long
         cRecNo = CType(CType(sender, DataGridView).CurrentRow.Cells.Item("F_ID").Value, Long)
-        cFormName = CType(CType(sender, DataGridView).CurrentRow.Cells.Item("NEXT_FORM").Value.ToString, String)
+        cFormName = CType(sender, DataGridView).CurrentRow.Cells.Item("NEXT_FORM").Value.ToString
         ReopenDialog(cFormName, cRecNo.ToString, False)
     End Sub
 
@@ -161,8 +161,7 @@ Public Class AddGroupToGroup
     End Sub
 
     Private Sub SaveInfo()
-        ' CInt(True) is -1, so the flag is set only when it was False.
-        If CInt(cRec.ModFlag) = 0 Then
+        If Not cRec.ModFlag Then
             cRec.ModFlag = True
         End If
         ApplyB.Enabled = True
@@ -180,8 +179,7 @@ Public Class AddGroupToGroup
     Private Sub SetPage4()
     End Sub
     Private Sub PageListOption(cSql As String, cListOb As DataGridView)
-        If cRst.Tables.Contains(cListOb.Name) Then
-        Else
+        If Not cRst.Tables.Contains(cListOb.Name) Then
             ' Each grid's table is loaded only once and then reused from cRst on later calls.
             cRst = ComboTab(cSql, cListOb.Name, cRst)
             cListOb.DataSource = cRst.Tables(cListOb.Name)
@@ -221,9 +219,7 @@ Public Class AddGroupToGroup
     Private Sub OkB_Click(sender As Object, e As EventArgs) Handles OkB.Click
         If cRec.ModFlag Then
             Beep()
-            ' The flags sum to 3 (Yes/No/Cancel buttons) and 48 (exclamation icon), so the vbYes
-            ' and vbNo cases can occur.
-            Select Case MsgBox("Current record properties have been modified." & vbCrLf & "Do you want to save the changes?", vbOKCancel + vbAbortRetryIgnore + vbQuestion + vbCritical, "Changes Not Saved!!")
+            Select Case MsgBox("Current record properties have been modified." & vbCrLf & "Do you want to save the changes?", vbYesNoCancel + vbExclamation, "Changes Not Saved!!")
                 Case vbCancel
                     Exit Sub
                 Case vbYes

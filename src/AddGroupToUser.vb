@@ -69,8 +69,7 @@ Public Class AddGroupToUser
                     Try
                         ' DBNull fields are skipped, so the control keeps the value SetComboOption
                         ' or the designer gave it.
-                        Dim TestNull As Boolean = IsDBNull(.dFields(.dLookup.Item(Cntl.Name)).fData)
-                        If TestNull = False Then
+                        If Not IsDBNull(.dFields(.dLookup.Item(Cntl.Name)).fData) Then
                             Select Case Cntl.GetType.Name
                                 Case "ComboBox"
                                     CType(Cntl, ComboBox).SelectedValue = .dFields(.dLookup.Item(Cntl.Name)).fData

@@ -102,7 +102,7 @@ Public Class AddUserOrGroupToGroup
         With DirectCast(sender, DataGridView)
             Dim ThisOb As Long
             ThisOb = CLng(.CurrentRow.Cells("F_ID").Value)
-            ReopenDialog(CStr(.CurrentRow.Cells("NEXT_FORM").Value.ToString), ThisOb.ToString, False)
+            ReopenDialog(.CurrentRow.Cells("NEXT_FORM").Value.ToString, ThisOb.ToString, False)
         End With
     End Sub
 
@@ -182,7 +182,7 @@ Public Class AddUserOrGroupToGroup
         ShowName.Text = "Add User or Group to this Group"
     End Sub
     Private Sub SaveInfo()
-        If CInt(cRec.ModFlag) = False Then
+        If Not cRec.ModFlag Then
             cRec.ModFlag = True
 
         End If
@@ -245,7 +245,7 @@ Public Class AddUserOrGroupToGroup
 
     Private Sub OkB_Click(sender As Object, e As EventArgs) Handles OkB.Click
 
-        If CInt(cRec.ModFlag) Then
+        If cRec.ModFlag Then
             Beep()
             Select Case MsgBox("Current record properties have been modified." & vbCrLf & "Do you want to save the changes?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNoCancel, "Changes Not Saved!!")
                 Case MsgBoxResult.Yes

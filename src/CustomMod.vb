@@ -491,7 +491,7 @@ L1:
             If MsgBox("There is missing data in the Record you are attempting to save:" + vbNewLine _
                       + "The following fields have EMPTY or NULL Data Values: " + vbNewLine + vbNewLine _
                       + "(" + SQryStr + ")" + vbNewLine + vbNewLine + "Press 'Ok' to accept " _
-                      + "the record or 'Cancel' to abort save.", MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, "Missing Data Detected") = MsgBoxResult.Cancel Then Exit Function
+                      + "the record or 'Cancel' to abort save.", MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation, "Missing Data Detected") = MsgBoxResult.Cancel Then Exit Function
         End If
         Dim RecDs As New DataSet
         Dim RecDa As New MySqlDataAdapter
@@ -629,7 +629,7 @@ L1:
         With DeleteRec
             If Not SysEditMode.EditAllowed Then Exit Function
             If MsgBox("The current record will be deleted from table " + cRec.TableName + "." + vbNewLine _
-                    + "Are you sure that you want to delete the record??", MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.AbortRetryIgnore, "Verify Record Delete!") = MsgBoxResult.Yes Then
+                    + "Are you sure that you want to delete the record??", MsgBoxStyle.YesNoCancel + MsgBoxStyle.Exclamation, "Verify Record Delete!") = MsgBoxResult.Yes Then
                 Try
                     Dim DelQry As String = "DELETE FROM " + cRec.TableName + " WHERE " + cRec.dFields(0).FName + " = " + CStr(cRec.dFields(0).fData)
                     CCCon()
@@ -663,7 +663,7 @@ L1:
             If MsgBox("There is missing data in the Record you are attempting to save:" + vbNewLine _
                       + "The following fields have EMPTY or NULL Data Values: " + vbNewLine + vbNewLine _
                       + "(" + SQryStr + ")" + vbNewLine + vbNewLine + "Press 'Ok' to accept " _
-                      + "the record or 'Cancel' to abort save.", MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, "Missing Data Detected") = MsgBoxResult.Cancel Then Exit Function
+                      + "the record or 'Cancel' to abort save.", MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation, "Missing Data Detected") = MsgBoxResult.Cancel Then Exit Function
         End If
         Dim RecDs As New DataSet
         Dim RecDa As New MySqlDataAdapter

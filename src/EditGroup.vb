@@ -183,7 +183,7 @@ Public Class EditGroup
         ' F_ID is the record to open and NEXT_FORM names the form for it, EditPerson for people
         ' and EditGroup for groups.
         Dim mval As Long = CType(CType(sender, DataGridView).CurrentRow.Cells("F_ID").Value, Long)
-        CustomMod.ReopenDialog(CType(CType(sender, DataGridView).CurrentRow.Cells("NEXT_FORM").Value.ToString, String),
+        CustomMod.ReopenDialog(CType(sender, DataGridView).CurrentRow.Cells("NEXT_FORM").Value.ToString,
                         mval.ToString, False)
     End Sub
     Private Sub Setvalue(sender As Object, e As EventArgs)

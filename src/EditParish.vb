@@ -154,7 +154,7 @@ Public Class EditParish
     End Sub
 
     Private Sub SaveInfo()
-        If cRec.ModFlag = 0 Then cRec.ModFlag = True
+        If Not cRec.ModFlag Then cRec.ModFlag = True
         Me.ApplyB.Enabled = True
     End Sub
     Private Sub SetPage0()

@@ -225,8 +225,7 @@ Public Class EditPerson
         ShowName.Text = "Properties for " & LName.Text & ", " & FName.Text
     End Sub
     Private Sub SaveInfo()
-        If cRec.ModFlag = True Then
-        Else
+        If Not cRec.ModFlag Then
             cRec.ModFlag = True
         End If
         ApplyB.Enabled = True
@@ -338,11 +337,9 @@ Public Class EditPerson
     Private Sub OkB_Click(sender As Object, e As EventArgs) Handles OkB.Click
         If cRec.ModFlag Then
             Beep()
-            ' OkCancel (1) Or YesNoCancel (3) gives 3, so the buttons shown are Yes, No and
-            ' Cancel, with the Exclamation icon added.
             Select Case MsgBox("Current record properties have been modified." & vbCrLf &
-            "Do you want to save the changes?", MsgBoxStyle.OkCancel Or
-            MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNoCancel, "Changes Not Saved!!")
+            "Do you want to save the changes?",
+            MsgBoxStyle.Exclamation + MsgBoxStyle.YesNoCancel, "Changes Not Saved!!")
                 Case MsgBoxResult.Cancel 'abort actions
                     Exit Sub
                 Case MsgBoxResult.Yes 'save changes
@@ -378,9 +375,7 @@ Public Class EditPerson
         End If
         If cRec.ModFlag Then
             SavePerson()
-            If cRec.ModFlag Then
-                'record not saved successfully
-            Else
+            If Not cRec.ModFlag Then
                 MsgBox("Changes to record successfully saved.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "Changes stored.")
                 OkB.Focus()
                 ApplyB.Enabled = False

@@ -122,21 +122,21 @@ Public Class EditServed
         Dim cTempV As Object = New Object()
         Select Case sender.GetType().Name
             Case "ComboBox"
-                cTemp = (CType(sender, ComboBox)).Name
+                cTemp = CType(sender, ComboBox).Name
                 cTempV = CType(sender, ComboBox).SelectedValue
             Case "TextBox"
                 cTemp = CType(sender, TextBox).Name
                 cTempV = CType(sender, TextBox).Text
             Case "CheckBox"
-                cTemp = (CType(sender, CheckBox)).Name
-                cTempV = (CType(sender, CheckBox)).Checked
+                cTemp = CType(sender, CheckBox).Name
+                cTempV = CType(sender, CheckBox).Checked
             Case "RadioButton"
-                cTemp = (CType(sender, RadioButton)).Name
-                cTempV = (CType(sender, RadioButton)).Checked
+                cTemp = CType(sender, RadioButton).Name
+                cTempV = CType(sender, RadioButton).Checked
             Case "CheckedListBox"
-                cTemp = (CType(sender, ListBox)).Name
+                cTemp = CType(sender, ListBox).Name
                 ' For a CheckedListBox, only the selected index is stored, not the checked items.
-                cTempV = (CType(sender, CheckedListBox)).SelectedIndex
+                cTempV = CType(sender, CheckedListBox).SelectedIndex
         End Select
         cRec = SetFieldValue(cRec, cTemp, cTempV)
         Call SaveInfo()
@@ -248,7 +248,7 @@ Public Class EditServed
         If cRec.ModFlag Then
             ' Verify changes
             Beep()
-            Select Case MsgBox("Current record properties have been modified." & vbCrLf & "Do you want to save the changes?", CType(vbOKCancel + vbAbortRetryIgnore + vbCritical + vbQuestion, MsgBoxStyle), "Changes Not Saved!!")
+            Select Case MsgBox("Current record properties have been modified." & vbCrLf & "Do you want to save the changes?", vbYesNoCancel + vbExclamation, "Changes Not Saved!!")
                 Case MsgBoxResult.Cancel
                     Exit Sub
                 Case MsgBoxResult.Yes

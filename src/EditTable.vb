@@ -146,8 +146,7 @@ Public Class EditTable
     Private Function AddContextItem(ByRef cMs As ContextMenuStrip, ByVal cTag As Long, ByVal cItm As String) As Boolean
         AddContextItem = False
         Try
-            Dim X As New ToolStripMenuItem
-            X = cMs.Items.Add(cItm)
+            Dim X As ToolStripMenuItem = cMs.Items.Add(cItm)
             X.Tag = cTag
             AddHandler X.Click, AddressOf ContextClick
         Catch ex As Exception
@@ -177,7 +176,6 @@ Public Class EditTable
             .dLookup = New Dictionary(Of String, Integer)
             .TableName = "tblassignment"
             cR = SetRec(cR)
-            .dFields(0).fData = 0
             .dFields(0).fData = cX
             cR = FindRec(cR)
             Select Case cY
@@ -260,7 +258,6 @@ Public Class EditTable
         cCombo.ValueMember = "ID"
         cCombo.Refresh()
         cCombo.SelectedValue = 0
-        cCombo.SelectedValue = 0
     End Sub
     Private Sub SetHead()
 
@@ -269,7 +266,7 @@ Public Class EditTable
         ShowName.Text = "Properties for Table ID# " & cRec.dFields(0).fData.ToString
     End Sub
     Private Sub SaveInfo()
-        If cRec.ModFlag = 0 Then
+        If Not cRec.ModFlag Then
             cRec.ModFlag = True
         End If
         ApplyB.Enabled = True
@@ -317,9 +314,7 @@ Public Class EditTable
     ''' </summary>
     Private Sub PageListOption(cSql As String, cListOb As DataGridView)
         Dim cName As String = cListOb.Name
-        If cRst.Tables.Contains(cName) Then
-
-        Else
+        If Not cRst.Tables.Contains(cName) Then
             cRst = ComboTab(cSql, cName, cRst)
             cListOb.DataSource = cRst.Tables(cListOb.Name)
             cListOb.Columns(cName & "_F_ID").DataPropertyName = "F_ID"

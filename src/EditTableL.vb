@@ -166,7 +166,6 @@ Public Class EditTableL
         cCombo.Refresh()
         ' Setting 0 clears the selection as long as no row has ID 0.
         cCombo.SelectedValue = 0
-        cCombo.SelectedValue = 0
     End Sub
 
     Private Sub SetHead()
@@ -178,7 +177,7 @@ Public Class EditTableL
     End Sub
 
     Private Sub SaveInfo()
-        If cRec.ModFlag = 0 Then
+        If Not cRec.ModFlag Then
             cRec.ModFlag = True
         End If
         ApplyB.Enabled = True
@@ -349,7 +348,6 @@ Public Class EditTableL
                 MsgBox("Record deleted successfully!", vbInformation, "Record deleted")
                 Close()
             End If
-            Exit Sub
         End If
     End Sub
 End Class

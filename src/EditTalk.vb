@@ -206,7 +206,7 @@ Public Class EditTalk
                              & "As icl LEFT JOIN imagtools ON icl.ImageID = imagtools.ImageID " _
                              & "ORDER BY WeekendID"
         Call PageListOption(cSql, L1)
-        TalkLab.Text = CType(cRec.dFields(cRec.dLookup("Talk")).fData + " history", String)
+        TalkLab.Text = cRec.dFields(cRec.dLookup("Talk")).fData + " history"
     End Sub
     Private Sub SetPage2()
 

@@ -154,7 +154,6 @@ Public Class EditTalkG
         cCombo.ValueMember = "ID"
         cCombo.Refresh()
         cCombo.SelectedValue = 0
-        cCombo.SelectedValue = 0
     End Sub
     Private Sub SetHead()
     End Sub
@@ -165,7 +164,7 @@ Public Class EditTalkG
 
     Private Sub SaveInfo()
         ' Flags the record as modified and enables Save.
-        If cRec.ModFlag = 0 Then cRec.ModFlag = True
+        If Not cRec.ModFlag Then cRec.ModFlag = True
         ApplyB.Enabled = True
     End Sub
 
@@ -223,14 +222,10 @@ Public Class EditTalkG
 
     Private Sub OkB_Click(sender As Object, e As EventArgs) Handles OkB.Click
         Dim Answer As Integer
-        ' VB True is -1, so this is the only value that counts as modified here.
-        If cRec.ModFlag = -1 Then
+        If cRec.ModFlag Then
             Beep()
-            ' The style flags combine to 3 (1 Or 2), which gives Yes/No/Cancel buttons, and to 48
-            ' (16 Or 48), which gives the exclamation icon. That is why vbYes and vbNo are tested
-            ' below.
             Answer = MsgBox("Current record properties have been modified." & vbCrLf &
-                            "Do you want to save the changes?", vbCritical Or vbExclamation Or vbOKCancel Or vbAbortRetryIgnore Or vbDefaultButton1,
+                            "Do you want to save the changes?", vbYesNoCancel + vbExclamation,
                             "Changes Not Saved!!")
             If Answer = vbCancel Then ' Don't do anything
                 Exit Sub

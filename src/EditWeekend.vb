@@ -184,8 +184,7 @@ Public Class EditWeekend
         ' Add another item to the specified Context Menu provided and associate it to added Click function
         Dim bRet As Boolean = False
         Try
-            Dim obTsi As New ToolStripMenuItem
-            obTsi = cMs.Items.Add(cItm)
+            Dim obTsi As ToolStripMenuItem = cMs.Items.Add(cItm)
             obTsi.Tag = cTag
             AddHandler obTsi.Click, New System.EventHandler(AddressOf ContextClick)
         Catch ex As Exception
@@ -218,14 +217,13 @@ Public Class EditWeekend
             xRec.TableName = "weekendpositions"
         End If
         xRec = SetRec(xRec)
-        xRec.dFields(0).fData = 0
         xRec.dFields(0).fData = nId
         xRec = FindRec(xRec)
         If nTag >= 1000 Then
             nTag = nTag - 1000
-            xRec = SetFieldValue(xRec, "TalkID", CType(nTag, Object))
+            xRec = SetFieldValue(xRec, "TalkID", nTag)
         Else
-            xRec = SetFieldValue(xRec, "PositionID", CType(nTag, Object))
+            xRec = SetFieldValue(xRec, "PositionID", nTag)
         End If
         If nTag = 0 Then
             xRec = DeleteRec(xRec)        ' If the tag is 0 then we need to remove this link
@@ -315,13 +313,13 @@ Public Class EditWeekend
 
     Private Sub SaveInfo()
         ' Procedure used to set the Modified Flag equal to true (if it is not already) without causing recursive calls again....
-        If Not CBool(cRec.ModFlag) Then cRec.ModFlag = True
+        If Not cRec.ModFlag Then cRec.ModFlag = True
         ApplyB.Enabled = True
     End Sub
 
     Private Sub SavePhotoA()
         ' Procedure used to set the Modified Flag for Photo equal to true (if it is not already) without causing recursive calls again....
-        If Not CBool(cPhoto.ModFlag) Then cPhoto.ModFlag = True
+        If Not cPhoto.ModFlag Then cPhoto.ModFlag = True
         ApplyB.Enabled = True
     End Sub
 #End Region

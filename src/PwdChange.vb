@@ -85,7 +85,7 @@ Public Class PwdChange
         cTries = 0
         Me.Text = "Change current password."
         ' Without edit mode the dialog closes with Abort before any entry is taken.
-        If Not SysEditMode.EditingMode AndAlso Not SysEditMode.EditingMode Then
+        If Not SysEditMode.EditingMode Then
             Beep()
             MsgBox("Unable to change password at this time." & vbCrLf & "The database is currently locked by another user." & vbCrLf & "Read only mode active!", MsgBoxStyle.Information, "Unable to change password.")
             CurrentUser.ClearLogin()

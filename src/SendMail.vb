@@ -58,9 +58,8 @@ You must have an email address saved to send email.",
 
     Private Sub SendMail_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
 
-        Dim S As SendMail = CType(sender, SendMail)
         ' Brings the dialog to the front once it is shown.
-        Call S.Activate()
+        Call Activate()
 
     End Sub
 End Class

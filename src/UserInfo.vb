@@ -87,17 +87,15 @@ Public Class UserInfo
 
     Private Sub SaveInfo()
         If Not SysEditMode.EditingMode Then
-            If Not SysEditMode.EditingMode Then
-                Beep()
-                MsgBox("Unable to make changes to profile at this time." & vbCrLf & _
-                       "The database is currently locked by another user." & vbCrLf & _
-                       "Read only mode active!", vbInformation, "Unable to change password.")
-                Me.Close()
-                Return
-            End If
+            Beep()
+            MsgBox("Unable to make changes to profile at this time." & vbCrLf & _
+                   "The database is currently locked by another user." & vbCrLf & _
+                   "Read only mode active!", vbInformation, "Unable to change password.")
+            Me.Close()
+            Return
         End If
-        ' ModFlag 0 compares as False, so any validated edit marks the record modified.
-        If cRec.ModFlag = 0 Then
+        ' Any validated edit marks the record modified.
+        If Not cRec.ModFlag Then
             cRec.ModFlag = True  'treat as new so record will be inserted
         End If
         ' Save becomes available only after a bound control has validated.
@@ -131,7 +129,7 @@ Public Class UserInfo
         If cRec.ModFlag Then
             Beep()
             Select Case MsgBox("Current profile informatino has been modified." & vbCrLf & _
-                               "Do you want to save the changes?", vbYesNoCancel + vbCritical + vbQuestion, "Changes Not Saved!!")
+                               "Do you want to save the changes?", vbYesNoCancel + vbExclamation, "Changes Not Saved!!")
                 Case vbCancel
                     Exit Sub
                 Case vbYes

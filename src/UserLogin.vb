@@ -29,9 +29,7 @@ Public Class UserLogin
 
     Public Property UserName As String
         Get
-            Dim RetVal As String
-            RetVal = cLogin.UserName
-            UserName = RetVal
+            Return cLogin.UserName
         End Get
         Set(XVal As String)
             cLogin.UserName = XVal
@@ -39,16 +37,12 @@ Public Class UserLogin
     End Property
     Public ReadOnly Property UserFull As String
         Get
-            Dim RetVal As String
-            RetVal = cLogin.UserFull
-            UserFull = RetVal
+            Return cLogin.UserFull
         End Get
     End Property
     Public Property UserID As Long
         Get
-            Dim RetVal As Long
-            RetVal = cLogin.UserID
-            UserID = RetVal
+            Return cLogin.UserID
         End Get
         Set(XVal As Long)
             cLogin.UserID = XVal
@@ -56,23 +50,17 @@ Public Class UserLogin
     End Property
     Public ReadOnly Property Authenticated As Boolean
         Get
-            Dim RetVal As Boolean
-            RetVal = cLogin.Authenticated
-            Authenticated = RetVal
+            Return cLogin.Authenticated
         End Get
     End Property
     Public ReadOnly Property ComputerName As String
         Get
-            Dim RetVal As String
-            RetVal = cLogin.CompName
-            ComputerName = RetVal
+            Return cLogin.CompName
         End Get
     End Property
     Public Property EmailAdd As String
         Get
-            Dim RetVal As String
-            RetVal = cLogin.EmailAdd
-            EmailAdd = RetVal
+            Return cLogin.EmailAdd
         End Get
         Set(XVal As String)
             cLogin.EmailAdd = XVal
@@ -80,9 +68,7 @@ Public Class UserLogin
     End Property
     Public ReadOnly Property UserLevel As Long
         Get
-            Dim RetVal As Long
-            RetVal = cLogin.UserLevel
-            UserLevel = RetVal
+            Return cLogin.UserLevel
         End Get
     End Property
     Public WriteOnly Property Password As String
@@ -102,44 +88,32 @@ Public Class UserLogin
     End Property
     Public ReadOnly Property PasswordSet As Boolean
         Get
-            Dim RetVal As Boolean
-            RetVal = cLogin.PwdSet
-            PasswordSet = RetVal
+            Return cLogin.PwdSet
         End Get
     End Property
     Public ReadOnly Property ManualLogin As Boolean
         Get
-            Dim RetVal As Boolean
-            RetVal = cLogin.ManualLogin
-            ManualLogin = RetVal
+            Return cLogin.ManualLogin
         End Get
     End Property
     Public ReadOnly Property PWDExpireDate As Date
         Get
-            Dim RetVal As Date
-            RetVal = cLogin.PwdExpire
-            PWDExpireDate = RetVal
+            Return cLogin.PwdExpire
         End Get
     End Property
     Public ReadOnly Property Blocked As Boolean
         Get
-            Dim RetVal As Boolean
-            RetVal = cLogin.Enabled
-            Blocked = RetVal
+            Return cLogin.Enabled
         End Get
     End Property
     Public ReadOnly Property LoginTries As Int16
         Get
-            Dim RetVal As Int16
-            RetVal = cLogin.LoginTries
-            LoginTries = RetVal
+            Return cLogin.LoginTries
         End Get
     End Property
     Public ReadOnly Property MustChangePwd As Boolean
         Get
-            Dim RetVal As Boolean
-            RetVal = cLogin.MustChange
-            MustChangePwd = RetVal
+            Return cLogin.MustChange
         End Get
     End Property
     Public Sub New()
@@ -155,7 +129,6 @@ Public Class UserLogin
             .CompName = My.Computer.Name
             .EmailAdd = ""
             .Authenticated = False
-            .GrpLkp = Nothing
             .GrpLkp = New Dictionary(Of String, Long)
         End With
     End Sub
