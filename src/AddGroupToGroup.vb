@@ -276,7 +276,7 @@ Public Class AddGroupToGroup
         End Select
     End Sub
 
-    Private Sub AddGroupToUser_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub AddGroupToGroup_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         cRst = Nothing
     End Sub
     Public Sub SetEditingMode()

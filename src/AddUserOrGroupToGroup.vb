@@ -315,7 +315,7 @@ Public Class AddUserOrGroupToGroup
     End Sub
 
 
-    Private Sub AddGroupToUser_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub AddUserOrGroupToGroup_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         cRst = Nothing
 
     End Sub

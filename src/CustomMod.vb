@@ -1067,9 +1067,9 @@ L3:
     End Function
 
     Private Function NzNum(tval As Object) As Double
-        Dim babl As String = Nz(tval)
-        If babl = "" Then babl = 0
-        Return CDbl(babl)
+        Dim cText As String = Nz(tval)
+        If cText = "" Then cText = 0
+        Return CDbl(cText)
     End Function
 
     Public Function Nz(tval As Object) As String

@@ -314,7 +314,7 @@ Public Class EditParish
         End Select
     End Sub
 
-    Private Sub EditWeekend_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub EditParish_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
         cRst = Nothing
     End Sub

@@ -427,9 +427,9 @@ Public Class EditPerson
         EmailB.Enabled = CustomMod.CurrentUser.IsAuthorized(AccEnter) Or CustomMod.CurrentUser.IsAuthorized(AccRector) Or CustomMod.CurrentUser.IsAuthorized(AccSecratariate)
     End Sub
     Private Sub nPwd_Validated(sender As Object, e As EventArgs) Handles nPwd.Validated
-        ' The record key goes into EncryptPwd, so the stored value depends on the id. Pwd is set
+        ' The record key goes into HashPwd, so the stored value depends on the id. Pwd is set
         ' here by name because the control is not named after the field.
-        Dim pVal As String = CustomMod.CurrentUser.EncryptPwd(nPwd.Text, cRec.dFields(0).fData)
+        Dim pVal As String = CustomMod.CurrentUser.HashPwd(nPwd.Text, cRec.dFields(0).fData)
         cRec = CustomMod.SetFieldValue(cRec, "Pwd", pVal)
         SaveInfo()
     End Sub

@@ -347,7 +347,7 @@ Public Class EditPosition
         End Select
     End Sub
 
-    Private Sub EditWeekend_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub EditPosition_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         cRst = Nothing
     End Sub
 

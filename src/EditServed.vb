@@ -118,27 +118,27 @@ Public Class EditServed
 
 
     Private Sub Setvalue(sender As Object, e As EventArgs)
-        Dim cTemp As String = String.Empty
-        Dim cTempV As Object = New Object()
+        Dim cName As String = String.Empty
+        Dim cValue As Object = New Object()
         Select Case sender.GetType().Name
             Case "ComboBox"
-                cTemp = CType(sender, ComboBox).Name
-                cTempV = CType(sender, ComboBox).SelectedValue
+                cName = CType(sender, ComboBox).Name
+                cValue = CType(sender, ComboBox).SelectedValue
             Case "TextBox"
-                cTemp = CType(sender, TextBox).Name
-                cTempV = CType(sender, TextBox).Text
+                cName = CType(sender, TextBox).Name
+                cValue = CType(sender, TextBox).Text
             Case "CheckBox"
-                cTemp = CType(sender, CheckBox).Name
-                cTempV = CType(sender, CheckBox).Checked
+                cName = CType(sender, CheckBox).Name
+                cValue = CType(sender, CheckBox).Checked
             Case "RadioButton"
-                cTemp = CType(sender, RadioButton).Name
-                cTempV = CType(sender, RadioButton).Checked
+                cName = CType(sender, RadioButton).Name
+                cValue = CType(sender, RadioButton).Checked
             Case "CheckedListBox"
-                cTemp = CType(sender, ListBox).Name
+                cName = CType(sender, ListBox).Name
                 ' For a CheckedListBox, only the selected index is stored, not the checked items.
-                cTempV = CType(sender, CheckedListBox).SelectedIndex
+                cValue = CType(sender, CheckedListBox).SelectedIndex
         End Select
-        cRec = SetFieldValue(cRec, cTemp, cTempV)
+        cRec = SetFieldValue(cRec, cName, cValue)
         Call SaveInfo()
     End Sub
 

@@ -62,9 +62,9 @@ Public Class EditTable
     ''' </summary>
     Private Sub SetDDMode()
 
-        Dim vX As Boolean = (CurrentUser.IsAuthorized(AccModify) Or CurrentUser.IsAuthorized(AccSetup) Or CurrentUser.IsAuthorized(AccRector))
-        L1.AllowDrop = vX
-        If vX Then
+        Dim lUnlock As Boolean = (CurrentUser.IsAuthorized(AccModify) Or CurrentUser.IsAuthorized(AccSetup) Or CurrentUser.IsAuthorized(AccRector))
+        L1.AllowDrop = lUnlock
+        If lUnlock Then
             SetContextMenus()
         End If
     End Sub
@@ -146,9 +146,9 @@ Public Class EditTable
     Private Function AddContextItem(ByRef cMs As ContextMenuStrip, ByVal cTag As Long, ByVal cItm As String) As Boolean
         AddContextItem = False
         Try
-            Dim X As ToolStripMenuItem = cMs.Items.Add(cItm)
-            X.Tag = cTag
-            AddHandler X.Click, AddressOf ContextClick
+            Dim obTsi As ToolStripMenuItem = cMs.Items.Add(cItm)
+            obTsi.Tag = cTag
+            AddHandler obTsi.Click, AddressOf ContextClick
         Catch ex As Exception
             CritMess(Err.Description, Err.Number, "Error in AddContextItem")
             Err.Clear()
@@ -163,38 +163,38 @@ Public Class EditTable
             EditB_Click(sender, e)
             If Not SysEditMode.EditingMode Then Exit Sub
         End If
-        Dim tS As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
-        Dim m1 As ContextMenuStrip = CType(tS.GetCurrentParent(), ContextMenuStrip)
-        Dim cGrid As DataGridView = CType(m1.SourceControl, DataGridView)
+        Dim obTsi As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
+        Dim cMenu As ContextMenuStrip = CType(obTsi.GetCurrentParent(), ContextMenuStrip)
+        Dim cGrid As DataGridView = CType(cMenu.SourceControl, DataGridView)
         Dim cRow As DataGridViewRow = cGrid.CurrentRow
         If cRow Is Nothing Then Exit Sub
         ' F_ID is tblassignment.AttableID, taken from the SetPage0 query.
-        Dim cX As Long = cRow.Cells("F_ID").Value
-        Dim cY As Long = tS.Tag
-        Dim cR As New TableRecord
-        With cR
+        Dim nId As Long = cRow.Cells("F_ID").Value
+        Dim nTag As Long = obTsi.Tag
+        Dim xRec As New TableRecord
+        With xRec
             .dLookup = New Dictionary(Of String, Integer)
             .TableName = "tblassignment"
-            cR = SetRec(cR)
-            .dFields(0).fData = cX
-            cR = FindRec(cR)
-            Select Case cY
+            xRec = SetRec(xRec)
+            .dFields(0).fData = nId
+            xRec = FindRec(xRec)
+            Select Case nTag
                 Case 0
                 Case 1
                     ' Not flips the stored flag, so choosing the item twice restores the original
                     ' role.
-                    cR = SetFieldValue(cR, "Secretary", Not (cR.dFields(cR.dLookup("Secretary")).fData))
+                    xRec = SetFieldValue(xRec, "Secretary", Not (xRec.dFields(xRec.dLookup("Secretary")).fData))
                 Case 2
-                    cR = SetFieldValue(cR, "TableLeader", Not (cR.dFields(cR.dLookup("TableLeader")).fData))
+                    xRec = SetFieldValue(xRec, "TableLeader", Not (xRec.dFields(xRec.dLookup("TableLeader")).fData))
             End Select
-            If cY = 0 Then
-                cR = DeleteRec(cR)
+            If nTag = 0 Then
+                xRec = DeleteRec(xRec)
             Else
-                cR = SaveRec(cR)
+                xRec = SaveRec(xRec)
             End If
             .dLookup = Nothing
         End With
-        cR = Nothing
+        xRec = Nothing
         ' The list is reloaded so the row icon, which is chosen by role in the query, matches the
         ' new flags.
         RefreshPage0()
@@ -206,8 +206,8 @@ Public Class EditTable
     ''' </summary>
     Private Sub ListSender(sender As Object, e As EventArgs)
         If CType(sender, DataGridView).CurrentRow Is Nothing Then Exit Sub
-        Dim cX As Long = DirectCast(sender, DataGridView).CurrentRow.Cells("F_ID").Value
-        ReopenDialog(DirectCast(sender, DataGridView).CurrentRow.Cells("NEXT_FORM").Value.ToString, cX.ToString, False)
+        Dim nId As Long = DirectCast(sender, DataGridView).CurrentRow.Cells("F_ID").Value
+        ReopenDialog(DirectCast(sender, DataGridView).CurrentRow.Cells("NEXT_FORM").Value.ToString, nId.ToString, False)
     End Sub
     ''' <summary>
     ''' The control Name must equal the field name, because SetFieldValue stores the value by that
@@ -438,7 +438,7 @@ Public Class EditTable
         If WeekendID.SelectedValue IsNot Nothing Then ReopenDialog("EditWeekend", WeekendID.SelectedValue.ToString, False)
     End Sub
 
-    Private Sub EditServed_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub EditTable_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         cRst = Nothing
     End Sub
 
@@ -466,16 +466,16 @@ Public Class EditTable
     End Sub
 #Region "Drag/Drop Code"
     Private Sub L1_DragDrop(sender As Object, e As DragEventArgs) Handles L1.DragDrop
-        Dim X As New TableRecord
-        With X
+        Dim xRec As New TableRecord
+        With xRec
             .TableName = "tblassignment"
             .dLookup = New Dictionary(Of String, Integer)
-            X = SetRec(X)
+            xRec = SetRec(xRec)
             .dFields(0).fData = 0
             Dim cDropID As Long = 0
             ' Text that cannot be parsed leaves cDropID at 0.
             Long.TryParse(CStr(e.Data.GetData(DataFormats.Text)), cDropID)
-            X = FindTheRec(X, "SELECT * FROM tblassignment WHERE (WeTableID = " & cRec.dFields(cRec.dLookup("WeTableID")).fData & ") AND (RecID = " & cDropID & ")")
+            xRec = FindTheRec(xRec, "SELECT * FROM tblassignment WHERE (WeTableID = " & cRec.dFields(cRec.dLookup("WeTableID")).fData & ") AND (RecID = " & cDropID & ")")
             ' A non-zero key means this person is already assigned to this table. Answering Yes
             ' adds a second assignment.
             If .dFields(0).fData <> 0 Then 'Red Flag - May not be allowed
@@ -491,12 +491,12 @@ Public Class EditTable
             End If
             ' Key 0 marks a new record, as in Load, so the found duplicate is not overwritten.
             .dFields(0).fData = 0
-            X = SetFieldValue(X, "WeTableID", cRec.dFields(0).fData)
+            xRec = SetFieldValue(xRec, "WeTableID", cRec.dFields(0).fData)
             ' The stored person comes from ddGroup(ddControlID), not from the dropped text.
-            X = SetFieldValue(X, "RecID", ddGroup(ddControlID).ValueLong)
-            X = SetFieldValue(X, "TableLeader", False)
-            X = SetFieldValue(X, "Secretary", False)
-            X = SaveRec(X)
+            xRec = SetFieldValue(xRec, "RecID", ddGroup(ddControlID).ValueLong)
+            xRec = SetFieldValue(xRec, "TableLeader", False)
+            xRec = SetFieldValue(xRec, "Secretary", False)
+            xRec = SaveRec(xRec)
             ' A non-zero key after SaveRec shows the row was stored. Only then is the list
             ' reloaded.
             If .dFields(0).fData <> 0 Then RefreshPage0()
@@ -504,7 +504,7 @@ Public Class EditTable
             ddControlID = 0
             .dLookup = Nothing
         End With
-        X = Nothing
+        xRec = Nothing
 
     End Sub
 

@@ -337,7 +337,7 @@ Public Class EditTalk
         End Select
     End Sub
 
-    Private Sub EditWeekend_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub EditTalk_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         ' The cached DataSet is dropped here, including the history table.
         cRst = Nothing

@@ -100,9 +100,9 @@ Public Class EditTalkG
     Private Sub ListSender(sender As Object, e As EventArgs)
         If CType(sender, DataGridView).CurrentRow Is Nothing Then Exit Sub
         ' The grid must have F_ID and NEXT_FORM columns, as bound in PageListOption.
-        Dim X As Long = CType(sender, Windows.Forms.DataGridView).CurrentRow.Cells("F_ID").Value
+        Dim nId As Long = CType(sender, Windows.Forms.DataGridView).CurrentRow.Cells("F_ID").Value
         CustomMod.ReopenDialog(CType(sender, Windows.Forms.DataGridView).CurrentRow.Cells("NEXT_FORM").Value.ToString,
-                               X.ToString, False)
+                               nId.ToString, False)
     End Sub
 
     Private Sub Setvalue(sender As Object, e As EventArgs)
@@ -296,10 +296,10 @@ Public Class EditTalkG
         If PersonID.SelectedValue IsNot Nothing Then CustomMod.ReopenDialog("EditPerson", PersonID.SelectedValue.ToString, False)
     End Sub
 
-    Private Sub GoPosition_Click(sender As Object, e As EventArgs) Handles GoTalk.Click
+    Private Sub GoTalk_Click(sender As Object, e As EventArgs) Handles GoTalk.Click
         If TalkID.SelectedValue IsNot Nothing Then CustomMod.ReopenDialog("EditTalk", TalkID.SelectedValue.ToString, False)
     End Sub
-    Private Sub EditServed_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub EditTalkG_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Clean up global structures
         cRst = Nothing
     End Sub

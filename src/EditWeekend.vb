@@ -555,7 +555,7 @@ Public Class EditWeekend
         SetNormalButtons()
     End Sub
 
-    Private Sub Gender_SelectedIndexChanged(sender As Object, e As EventArgs) Handles WeekendGender.SelectedIndexChanged
+    Private Sub WeekendGender_SelectedIndexChanged(sender As Object, e As EventArgs) Handles WeekendGender.SelectedIndexChanged
         SetHead()
     End Sub
 #End Region

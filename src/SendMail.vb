@@ -1,7 +1,7 @@
 Option Explicit On
 
 Public Class SendMail
-    Private Sub Sendb_Button_Click(sender As Object, e As EventArgs) Handles SendB.Click
+    Private Sub SendB_Click(sender As Object, e As EventArgs) Handles SendB.Click
 
         ' CC may stay empty.
         If String.IsNullOrEmpty(ToAdd.Text) Or String.IsNullOrEmpty(Subj.Text) Or String.IsNullOrEmpty(BodyMess.Text) Then

@@ -160,7 +160,7 @@ Public Class UserLogin
                 MyRec = SaveRec(MyRec)
             End If
         End If
-        tPWD = EncryptPwd(PwdT, MyRec.dFields(0).fData)
+        tPWD = HashPwd(PwdT, MyRec.dFields(0).fData)
 
         If tPWD = MyRec.dFields(MyRec.dLookup.Item("Pwd")).fData Then
             With cLogin
@@ -202,7 +202,7 @@ Public Class UserLogin
             Return (2)
         ElseIf cLogin.Npwd = cLogin.Cpwd Then
             Return (3)
-        ElseIf EncryptPwd(cLogin.Cpwd, cLogin.UserID) <> cLogin.Pwd Then
+        ElseIf HashPwd(cLogin.Cpwd, cLogin.UserID) <> cLogin.Pwd Then
             Return (4)
         Else
             Try
@@ -212,7 +212,7 @@ Public Class UserLogin
                     MyRec = SetRec(MyRec)
                     .dFields(0).fData = cLogin.UserID
                     MyRec = LoadRec(MyRec)
-                    MyRec = SetFieldValue(MyRec, "Pwd", EncryptPwd(cLogin.Npwd, cLogin.UserID))
+                    MyRec = SetFieldValue(MyRec, "Pwd", HashPwd(cLogin.Npwd, cLogin.UserID))
                     MyRec = SetFieldValue(MyRec, "PwdChangeLogin", False)
                     MyRec.ModFlag = True
                     MyRec = SaveRec(MyRec)
@@ -276,20 +276,20 @@ Public Class UserLogin
         Dim SQLmsg As String
         Dim r As Integer
         Dim nx As Integer
-        Dim Klb1 As Dictionary(Of String, Long).KeyCollection
+        Dim cKeys As Dictionary(Of String, Long).KeyCollection
 
         Getgrouplink = cLkp
         Try
             Call CCCon()
-            Klb1 = Getgrouplink.Keys
-            Do While nx < Klb1.Count
+            cKeys = Getgrouplink.Keys
+            Do While nx < cKeys.Count
                 'for each grouplinked group find the linked groups.  Then recursivly repeat until all group links are found.
                 SQLmsg = "SELECT Gp2.GroupName, Gp2.GroupLevel FROM groupings AS Gp1 INNER JOIN (grouplink INNER JOIN groupings As Gp2 ON " +
                     "grouplink.GroupJoinID = Gp2.GroupID) ON Gp1.GroupID = grouplink.GroupID WHERE ((Gp2.EnabledG=True) AND (Gp1.GroupName = " +
                     "@GroupName));"
 
                 da.SelectCommand = New MySqlCommand(SQLmsg, dbCon)
-                da.SelectCommand.Parameters.AddWithValue("@GroupName", Klb1(nx).ToString)
+                da.SelectCommand.Parameters.AddWithValue("@GroupName", cKeys(nx).ToString)
                 da.Fill(ds, "OutTab")
                 With ds.Tables("OutTab")
                     For r = 0 To .Rows.Count - 1
@@ -300,7 +300,7 @@ Public Class UserLogin
                     Next
                 End With
                 nx += 1
-                Klb1 = Getgrouplink.Keys
+                cKeys = Getgrouplink.Keys
                 ds.Tables.Clear()
             Loop
 
@@ -326,11 +326,11 @@ Public Class UserLogin
             IsAuthorized = True
         End If
     End Function
-    Public Function EncryptPwd(ByVal oPwd As String, ByVal cUid As Long) As String
-        Dim h As Byte()
-        h = System.Text.Encoding.UTF8.GetBytes(oPwd & cUid.ToString)
-        Dim h2 As New Security.Cryptography.SHA384Managed
-        EncryptPwd = Convert.ToBase64String(h2.ComputeHash(h))
+    Public Function HashPwd(ByVal oPwd As String, ByVal cUid As Long) As String
+        Dim aBytes As Byte()
+        aBytes = System.Text.Encoding.UTF8.GetBytes(oPwd & cUid.ToString)
+        Dim oSha As New Security.Cryptography.SHA384Managed
+        HashPwd = Convert.ToBase64String(oSha.ComputeHash(aBytes))
     End Function
     Private Function LoadUID(ByVal cRec As TableRecord, ByVal mField As String, ByVal mVal As String) As TableRecord
 

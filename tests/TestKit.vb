@@ -64,7 +64,7 @@ Public Module TestKit
     Public Function NewUser(cName As String, cPwd As String, cLevel As Long) As Long
         Start()
         Dim cID As Long = Exec("INSERT INTO people (FName, LName, Gender, UserName, LoginEnabled) VALUES ('Test', @p0, 1, @p0, 1)", cName)
-        Exec("UPDATE people SET Pwd = @p0 WHERE RecID = @p1", CurrentUser.EncryptPwd(cPwd, cID), cID)
+        Exec("UPDATE people SET Pwd = @p0 WHERE RecID = @p1", CurrentUser.HashPwd(cPwd, cID), cID)
         Dim gID As Long = Exec("INSERT INTO groupings (GroupName, GroupLevel) VALUES (@p0, @p1)", "G" & cName, cLevel)
         Exec("INSERT INTO grouplink (UserID, GroupJoinID) VALUES (@p0, @p1)", cID, gID)
         Return cID

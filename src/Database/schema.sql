@@ -178,7 +178,7 @@ INSERT INTO statelist (StateText) VALUES
   ('Pennsylvania'), ('Rhode Island'), ('South Carolina'), ('South Dakota'), ('Tennessee'), ('Texas'), ('Utah'),
   ('Vermont'), ('Virginia'), ('Washington'), ('West Virginia'), ('Wisconsin'), ('Wyoming');
 
--- The first administrator: user admin, password ChangeMe1 (stored as EncryptPwd(password, RecID)), changed at first login.
+-- The first administrator: user admin, password ChangeMe1 (stored as HashPwd(password, RecID)), changed at first login.
 INSERT INTO groupings (GroupID, GroupName, GroupDesc, GroupLevel, EnabledG) VALUES (1, 'Administrators', 'All access', 2047, 1);
 INSERT INTO people (RecID, FName, LName, Email, Gender, UserName, Pwd, LoginEnabled, PwdChangeLogin)
   VALUES (1, 'System', 'Administrator', 'admin@localhost', 1, 'admin', TO_BASE64(UNHEX(SHA2(CONCAT('ChangeMe1', 1), 384))), 1, 1);
