@@ -19,7 +19,7 @@ Public Class AddUserOrGroupToGroup
         cRec.dLookup = New Dictionary(Of String, Integer)
         cRec = SetRec(cRec)
         ' The caller passes the target group's ID in the form's Text before showing it. It must be
-        ' read here and at 258, because ShowRecord later overwrites Text with the header.
+        ' read here and in the SetFieldValue call below, because ShowRecord later overwrites Text with the header.
         If String.IsNullOrEmpty(Me.Text) Then
             CritMess("Unable to add User or Group!!", 2211, "No GroupID Specified!")
             Me.Close()

@@ -117,7 +117,7 @@ Public Class EditTalk
 
     End Sub
     Private Sub SetListClick()
-        ' Add Handler for double-click of vDGV
+        ' Add Handler for double-click of L1
         RemoveHandler L1.DoubleClick, AddressOf ListSender
         AddHandler L1.DoubleClick, AddressOf ListSender
     End Sub
