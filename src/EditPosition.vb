@@ -58,35 +58,35 @@ Public Class EditPosition
 
     Private Sub ShowRecord()
         With cRec
-            For Each uColl As Control In Tab1.Controls
-                If .dLookup.ContainsKey(uColl.Name) Then
+            For Each cCtl As Control In Tab1.Controls
+                If .dLookup.ContainsKey(cCtl.Name) Then
                     Try
                         ' Controls are filled only for a saved record with a non-null value. A
                         ' value that fails conversion is swallowed by the Catch, and the control
                         ' keeps what it showed before.
-                        If Not IsDBNull(.dFields(.dLookup(uColl.Name)).fData) And .dFields(0).fData <> 0 Then
-                            Select Case uColl.GetType.Name
+                        If Not IsDBNull(.dFields(.dLookup(cCtl.Name)).fData) And .dFields(0).fData <> 0 Then
+                            Select Case cCtl.GetType.Name
                                 Case "ComboBox"
-                                    CType(uColl, ComboBox).SelectedValue = CLng(.dFields(.dLookup(uColl.Name)).fData)
-                                    uColl.Refresh()
+                                    CType(cCtl, ComboBox).SelectedValue = CLng(.dFields(.dLookup(cCtl.Name)).fData)
+                                    cCtl.Refresh()
                                 Case "TextBox"
-                                    CType(uColl, TextBox).Text = .dFields(.dLookup(uColl.Name)).fData
+                                    CType(cCtl, TextBox).Text = .dFields(.dLookup(cCtl.Name)).fData
                                 Case "CheckBox"
-                                    CType(uColl, CheckBox).Checked = CBool(.dFields(.dLookup(uColl.Name)).fData)
+                                    CType(cCtl, CheckBox).Checked = CBool(.dFields(.dLookup(cCtl.Name)).fData)
                                 Case "RadioButton"
-                                    CType(uColl, RadioButton).Checked = CBool(.dFields(.dLookup(uColl.Name)).fData)
+                                    CType(cCtl, RadioButton).Checked = CBool(.dFields(.dLookup(cCtl.Name)).fData)
                                 Case "CheckedListBox"
-                                    CType(uColl, CheckedListBox).SelectedIndex = CInt(.dFields(.dLookup(uColl.Name)).fData)
+                                    CType(cCtl, CheckedListBox).SelectedIndex = CInt(.dFields(.dLookup(cCtl.Name)).fData)
                                 Case "DateTimePicker"
-                                    CType(uColl, DateTimePicker).Value = .dFields(.dLookup(uColl.Name)).fData
+                                    CType(cCtl, DateTimePicker).Value = .dFields(.dLookup(cCtl.Name)).fData
                             End Select
                         End If
                     Catch
                         Err.Clear()
                     End Try
                     ' Writes the control's value back into cRec when focus leaves it.
-                    RemoveHandler uColl.Validated, AddressOf Setvalue
-                    AddHandler uColl.Validated, New EventHandler(AddressOf Setvalue)
+                    RemoveHandler cCtl.Validated, AddressOf Setvalue
+                    AddHandler cCtl.Validated, New EventHandler(AddressOf Setvalue)
                 End If
             Next
             If .dFields(0).fData = 0 Then
